@@ -1,0 +1,263 @@
+Imports System.Data.OleDb
+Imports System.Data.SqlClient
+
+Public Class TestDb
+    Public testoleconn As OleDbConnection
+    Public testdbconn As SqlConnection
+    Public testmyconn As MySQLDriverCS.MySQLConnection
+
+    Private isdo As Boolean
+    Public Sub loaddb()
+        ' Any failing statement is skipped and execution goes on with the next one. A bad table or
+        ' column name therefore leaves the list partly filled, yet the closing lines still run:
+        ' the finished label, the enabled exit button, isdo reset and the timer stopped.
+        On Error Resume Next
+        Dim ewkc As Integer
+        ' DoEvents inside the read loops lets Timer1 tick again while a load is running. isdo
+        ' stays True until the end, so Timer1_Tick does not start a second load on top of this
+        ' one.
+        isdo = True
+        '从Access中载入数据
+        If Not (testoleconn Is Nothing) Then
+            Dim strSelected As String
+            Dim oleadocmd As New OleDbCommand
+            Dim oleReader As OleDbDataReader
+            If testoleconn.State = ConnectionState.Closed Then
+                testoleconn.Open()
+            End If
+            oleadocmd.Connection = testoleconn
+            Dim zxy As String
+            ' SelectedIndex 0 sorts descending. Any other index, including -1 with nothing
+            ' selected, sorts ascending.
+            If MainForm.ComboBox72.SelectedIndex = 0 Then
+                zxy = " desc"
+            Else
+                zxy = " asc"
+            End If
+            ' Only the exact text "0" or non-numeric text loads every row. Any other numeric text,
+            ' such as "00" or " 0", goes into TOP unchanged, because this comparison uses the
+            ' untrimmed text.
+            If IsNumeric(MainForm.TextBox74.Text) Then
+                If MainForm.TextBox74.Text = "0" Then
+                    strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                Else
+                    strSelected = "select top " & MainForm.TextBox74.Text.Trim & " * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                End If
+            Else
+                strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+            End If
+            oleadocmd.CommandText = strSelected
+            oleReader = oleadocmd.ExecuteReader()
+            ListView7.Items.Clear()
+            If Not (oleReader Is Nothing) Then
+                While oleReader.Read()
+                    ' The order-by column also fills the ID column. Subitems must then follow the
+                    ' designer column order of title, content, publish time, source, author.
+                    ListView7.Items.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox33.Text.Trim)), "", oleReader.Item(MainForm.ComboBox33.Text.Trim)))
+                    ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox14.Text.Trim)), "", oleReader.Item(MainForm.ComboBox14.Text.Trim)))
+                    If MainForm.ComboBox13.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox13.Text.Trim)), "", oleReader.Item(MainForm.ComboBox13.Text.Trim)))
+                    Else
+                        ' An unset column still adds an empty subitem, so the later values stay
+                        ' under their own headers.
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox16.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox16.Text.Trim)), "", oleReader.Item(MainForm.ComboBox16.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox12.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox12.Text.Trim)), "", oleReader.Item(MainForm.ComboBox12.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox15.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(oleReader.Item(MainForm.ComboBox15.Text.Trim)), "", oleReader.Item(MainForm.ComboBox15.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    ewkc += 1
+                    ' The label and message pump are refreshed once every 10 rows rather than on
+                    ' every row. For example, 1000 rows give 100 refreshes.
+                    If ewkc Mod 10 = 0 Then
+                        Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
+                        My.Application.DoEvents()
+                    End If
+                End While
+                oleReader.Close()
+            End If
+            oleadocmd.Dispose()
+            oleadocmd = Nothing
+            ' The connection is dropped from this field but not closed here. A later loaddb call
+            ' skips this source unless the caller assigns a connection again.
+            testoleconn = Nothing
+            '从Mssql中载入数据
+        ElseIf Not (testdbconn Is Nothing) Then
+            Dim str2 As String
+            Dim sqlcmd As New SqlCommand
+            Dim sqlReader As SqlDataReader
+            If testdbconn.State = ConnectionState.Closed Then
+                testdbconn.Open()
+            End If
+            sqlcmd.Connection = testdbconn
+            Dim zxy As String
+            If MainForm.ComboBox73.SelectedIndex = 0 Then
+                zxy = " desc"
+            Else
+                zxy = " asc"
+            End If
+            If IsNumeric(MainForm.TextBox75.Text) Then
+                ' Same limit rule as the Access branch: only the exact text "0" or non-numeric
+                ' text means no TOP clause.
+                If MainForm.TextBox75.Text = "0" Then
+                    str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                Else
+                    str2 = "select top " & MainForm.TextBox75.Text.Trim & " * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                End If
+            Else
+                str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+            End If
+            sqlcmd.CommandText = str2
+            sqlReader = sqlcmd.ExecuteReader()
+            ListView7.Items.Clear()
+            If Not (sqlReader Is Nothing) Then
+                While sqlReader.Read()
+                    ListView7.Items.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox34.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox34.Text.Trim)))
+                    ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox32.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox32.Text.Trim)))
+                    If MainForm.ComboBox31.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox31.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox31.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox30.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox30.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox30.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox29.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox29.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox29.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox28.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(sqlReader.Item(MainForm.ComboBox28.Text.Trim)), "", sqlReader.Item(MainForm.ComboBox28.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    ewkc += 1
+                    If ewkc Mod 10 = 0 Then
+                        Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
+                        My.Application.DoEvents()
+                    End If
+                End While
+                sqlReader.Close()
+            End If
+            sqlcmd.Dispose()
+            sqlcmd = Nothing
+            ' As with Access, the field is cleared without closing the connection, so another load
+            ' needs a new assignment.
+            testdbconn = Nothing
+            '从Mysql中载入数据
+        ElseIf Not (testmyconn Is Nothing) Then
+            Dim myocmd As New MySQLDriverCS.MySQLCommand
+            Dim mycmd As New MySQLDriverCS.MySQLCommand
+            Dim strSelected As String
+            Dim myReader As MySQLDriverCS.MySQLDataReader
+            If testmyconn.State = ConnectionState.Closed Then
+                testmyconn.Open()
+            End If
+            myocmd.Connection = testmyconn
+            ' This runs on the same connection before the select, so the text columns read below
+            ' come back in this character set.
+            myocmd.CommandText = "Set Names 'gb2312'"
+            myocmd.ExecuteNonQuery()
+            myocmd.Dispose()
+            Dim zxy As String
+            If MainForm.ComboBox74.SelectedIndex = 0 Then
+                zxy = " desc"
+            Else
+                zxy = " asc"
+            End If
+            If IsNumeric(MainForm.TextBox76.Text) Then
+                ' MySQL takes the row count as a trailing LIMIT clause instead of TOP. The "0" and
+                ' non-numeric cases still load all rows.
+                If MainForm.TextBox76.Text = "0" Then
+                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
+                Else
+                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy & " limit " & MainForm.TextBox76.Text.Trim
+                End If
+            Else
+                strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
+            End If
+            mycmd.Connection = testmyconn
+            mycmd.CommandText = strSelected
+            myReader = mycmd.ExecuteReader()
+            ListView7.Items.Clear()
+            If Not (myReader Is Nothing) Then
+                While myReader.Read()
+                    ListView7.Items.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox35.Text.Trim)), "", myReader.Item(MainForm.ComboBox35.Text.Trim)))
+                    ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox41.Text.Trim)), "", myReader.Item(MainForm.ComboBox41.Text.Trim)))
+                    If MainForm.ComboBox40.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox40.Text.Trim)), "", myReader.Item(MainForm.ComboBox40.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox39.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox39.Text.Trim)), "", myReader.Item(MainForm.ComboBox39.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox38.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox38.Text.Trim)), "", myReader.Item(MainForm.ComboBox38.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    If MainForm.ComboBox37.Text.Trim <> "" Then
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add(IIf(IsDBNull(myReader.Item(MainForm.ComboBox37.Text.Trim)), "", myReader.Item(MainForm.ComboBox37.Text.Trim)))
+                    Else
+                        ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
+                    End If
+                    ewkc += 1
+                    If ewkc Mod 10 = 0 Then
+                        Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
+                        My.Application.DoEvents()
+                    End If
+                End While
+                myReader.Close()
+            End If
+            mycmd.Dispose()
+            mycmd = Nothing
+            ' Clearing the field means a later call falls through all three branches and only runs
+            ' the closing lines.
+            testmyconn = Nothing
+        End If
+        Me.Label2.Text = "数据加载完毕!"
+        ' The exit button stays disabled until loading ends, so the form cannot be hidden in the
+        ' middle of a load.
+        Me.Button1.Enabled = True
+        isdo = False
+        Timer1.Enabled = False
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If isdo = False Then
+            Call loaddb()
+        End If
+    End Sub
+
+    Private Sub TestDb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The load starts from the timer, not from Load itself, so the form can be shown before
+        ' the blocking read begins. loaddb turns the timer off when it finishes, so the load runs
+        ' once per show.
+        Me.Timer1.Enabled = True
+        isdo = False
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' The form is hidden rather than closed, so this instance and its loaded list remain
+        ' available.
+        Me.Hide()
+    End Sub
+
+End Class
