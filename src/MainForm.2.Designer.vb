@@ -5,7 +5,6 @@ Partial Class MainForm
     Friend WithEvents Button24 As System.Windows.Forms.Button
     Friend WithEvents Button20 As System.Windows.Forms.Button
     Friend WithEvents Button23 As System.Windows.Forms.Button
-    Friend WithEvents ListView4 As System.Windows.Forms.ListView
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader17 As System.Windows.Forms.ColumnHeader
     Friend WithEvents TabControl7 As System.Windows.Forms.TabControl

@@ -29,7 +29,7 @@ Partial Public Class MainForm
     ''' statement is skipped and execution goes on with the next line, so a failed query leaves the
     ''' lists partly filled instead of raising an error.
     ''' </summary>
-    Private Sub TreeView2_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs)
+    Private Sub TreeView2_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         On Error Resume Next
         ' Checked first, so an active keyword collection blocks the switch even if status1 shows
         ' no running work.
@@ -163,13 +163,13 @@ Partial Public Class MainForm
 
         End Select
     End Sub
-    Private Sub Panel6_Resize(sender As Object, e As EventArgs)
+    Private Sub Panel6_Resize(sender As Object, e As EventArgs) Handles Panel6.Resize
         ' Keeps GroupBox1 70 pixels shorter than the panel, so it follows the panel's height.
         Me.GroupBox1.Height = Me.Panel6.Height - 70
 
     End Sub
 
-    Private Sub GroupBox1_Resize(sender As Object, e As EventArgs)
+    Private Sub GroupBox1_Resize(sender As Object, e As EventArgs) Handles GroupBox1.Resize
         ' ListView22 fills the group box apart from a fixed 70-pixel band in height and 20 pixels
         ' in width. The buttons below are moved to 30 pixels past the list's height, so they stay
         ' in one row under the list.
@@ -184,7 +184,7 @@ Partial Public Class MainForm
         Me.Button99.Top = Me.ListView22.Height + 30
     End Sub
 
-    Private Sub Panel7_Resize(sender As Object, e As EventArgs)
+    Private Sub Panel7_Resize(sender As Object, e As EventArgs) Handles Panel7.Resize
         ' The three group boxes keep the panel's width less 10. GroupBox5 also follows the panel's
         ' height less a fixed 435, so it grows and shrinks one for one with the panel.
         Me.GroupBox3.Width = Me.Panel7.Width - 10

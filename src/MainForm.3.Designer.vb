@@ -52,8 +52,6 @@ Partial Class MainForm
     Friend WithEvents Button42 As System.Windows.Forms.Button
     Friend WithEvents TextBox37 As System.Windows.Forms.TextBox
     Friend WithEvents Label77 As System.Windows.Forms.Label
-    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
     Friend WithEvents Button50 As System.Windows.Forms.Button
     Friend WithEvents Button49 As System.Windows.Forms.Button

@@ -214,7 +214,7 @@ Partial Public Class MainForm
 #Region "收藏夹"
 
     '直接添加到收藏夹
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Adds a keyword to ctkws, or edits one, depending on Button1's caption. It then keeps
         ' ListView22 in step with the table.
@@ -320,18 +320,18 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         SelectAll(Button2, ListView22)
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' DelListDb is passed the delete statement up to "id =", together with the grid whose rows
         ' it acts on.
         DelListDb(ListView22, "delete * from ctkws where id =")
     End Sub
 
     '开始采集
-    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
 
         ' Button6 toggles between start or resume and pause, judged by its caption. NumericUpDown2
         ' gives the thread count for both directions.
@@ -499,7 +499,7 @@ Partial Public Class MainForm
 #Region "文章管理"
 
 
-    Private Sub GroupBox9_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox9_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox9.Resize
         ' The list leaves 90 px for controls below it, and each button sits 55 px under the list's
         ' height.
         ListView1.Height = GroupBox9.Height - 90
@@ -514,7 +514,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Panel15_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel15_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel15.Resize
         ' Resizing Panel15 resizes GroupBox9, whose own handler then lays out the list and
         ' buttons.
         GroupBox9.Height = Panel15.Height - 70
@@ -522,20 +522,20 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Panel16_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Panel16_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel16.Resize
         GroupBox12.Width = Panel16.Width - 10
         GroupBox12.Height = Panel16.Height - 20
     End Sub
 
 
-    Private Sub GroupBox12_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox12_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox12.Resize
         WebBrowser1.Width = GroupBox12.Width - 20
         ' The browser takes the group's height minus 230 px, leaving that space for the article
         ' fields in the group.
         WebBrowser1.Height = GroupBox12.Height - 230
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button15.Click
         ' The category box appears directly above Button15 (its Top is Button15.Top minus its own
         ' height), and a second click hides it.
         If Not GroupBox16.Visible Then
@@ -574,7 +574,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button14.Click
         ' The button is disabled while GetContent runs on the UI thread, which blocks a second
         ' click until the call returns.
         Button14.Enabled = False
@@ -586,7 +586,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Shows the double-clicked article in the detail fields and previews its HTML in WebBrowser1.
     ''' </summary>
-    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
 
         On Error Resume Next
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
@@ -629,11 +629,11 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button19_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button19.Click
         SelectAll(Button19, ListView1)
     End Sub
 
-    Private Sub Button18_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button18_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button18.Click
         ' Articles are deleted only when the answer is Yes.
         If MsgBox("是否真的要删除？", 4) = vbYes Then
             DelListDb(ListView1, "delete * from content where id =")

@@ -47,7 +47,6 @@ Partial Class MainForm
     Friend WithEvents Button95 As System.Windows.Forms.Button
     Friend WithEvents Button96 As System.Windows.Forms.Button
     Friend WithEvents Button97 As System.Windows.Forms.Button
-    Friend WithEvents ListView15 As System.Windows.Forms.ListView
     Friend WithEvents ColumnHeader51 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader52 As System.Windows.Forms.ColumnHeader
     Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton

@@ -77,7 +77,7 @@ Partial Public Class MainForm
 
     End Sub
     '发布管理各个分页居然大小
-    Private Sub TabPage11_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage11_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage11.Resize
         ''access
         ListView2.Width = TabPage11.Width - 20
         ' The list fills the page minus a fixed band, and the button panel is pinned 110 pixels
@@ -86,14 +86,14 @@ Partial Public Class MainForm
         ListView2.Height = TabPage11.Height - 160
         Panel20.Top = TabPage11.Height - 110
     End Sub
-    Private Sub TabPage12_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage12_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage12.Resize
         ''MySql
         ListView6.Width = TabPage12.Width - 20
         ListView6.Height = TabPage12.Height - 160
         Panel22.Top = TabPage12.Height - 110
     End Sub
 
-    Private Sub TabPage13_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage13_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage13.Resize
         ''sqlServer
         ListView3.Width = TabPage13.Width - 20
         ' This page reserves 255 pixels below the list instead of 160. A page 500 pixels high
@@ -101,7 +101,7 @@ Partial Public Class MainForm
         ListView3.Height = TabPage13.Height - 255
         Panel21.Top = TabPage13.Height - 110
     End Sub
-    Private Sub TabPage17_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage17_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage17.Resize
         ''Free
         ListView10.Width = TabPage17.Width - 20
         ' With a 265-pixel reserve, a page 500 pixels high gives a list height of 235 and a panel
@@ -110,7 +110,7 @@ Partial Public Class MainForm
         Panel23.Top = TabPage17.Height - 110
     End Sub
 
-    Private Sub TabPage26_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage26_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage26.Resize
         ''文本文件
         ListView11.Width = TabPage26.Width - 20
         ' The same 265-pixel layout is used as on TabPage17.
@@ -118,7 +118,7 @@ Partial Public Class MainForm
         Panel24.Top = TabPage26.Height - 110
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
         ' The button is disabled while BaseFun.GetContent fills ListView2, using the category in
         ' ComboBox4 and the value in ComboBox10, so a second click cannot start an overlapping
         ' load.
@@ -350,7 +350,7 @@ Partial Public Class MainForm
         ' button.
         Call BaseFun.SelectAll(Button9, ListView3)
     End Sub
-    Private Sub Button57_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button57_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button57.Click
         On Error Resume Next
         ' All four fields are required, password included. The string built below carries User ID
         ' and Password, so SQL Server authentication is what gets attempted.
@@ -438,7 +438,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button45_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button45_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button45.Click
         On Error Resume Next
         ' This mirrors Button10 for the publishing side, reading TextBox38 and TextBox7 and
         ' filling ComboBox11.
@@ -481,7 +481,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click
         On Error Resume Next
         ' Field mapping requires the table list that Button45 fills.
         If ComboBox11.Items.Count = 0 Then
@@ -533,7 +533,7 @@ Partial Public Class MainForm
             ComboBox33.SelectedIndex = 0
         End If
     End Sub
-    Private Sub TextBox38_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox38.Click
         OpenFileDialog1.Title = "请选择Access数据库文件所在路径"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()
@@ -546,7 +546,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub CheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox8.CheckedChanged
         ' This is the publishing-side copy of CheckBox7. It governs TextBox7, which Button45 reads
         ' when choosing between the plain and the password connection string.
         If CheckBox8.Checked = True Then

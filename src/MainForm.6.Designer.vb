@@ -62,7 +62,6 @@ Partial Class MainForm
     Friend WithEvents Label53 As System.Windows.Forms.Label
     Friend WithEvents Button29 As System.Windows.Forms.Button
     Friend WithEvents Button28 As System.Windows.Forms.Button
-    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents Label39 As System.Windows.Forms.Label
     Friend WithEvents Label183 As System.Windows.Forms.Label

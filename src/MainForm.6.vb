@@ -21,7 +21,7 @@ Partial Public Class MainForm
     ''' failures never throw. After each open call, only a non-empty Err.Description marks failure.
     ''' Resize handlers keep each tab's group box, list view and buttons in step with the window.
     ''' </summary>
-    Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button46.Click
         On Error Resume Next
         ' The title and content mappings are read from the combo text, so typed values pass these
         ' checks as well as picked ones.
@@ -72,7 +72,7 @@ Partial Public Class MainForm
 
 
     End Sub
-    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
         On Error Resume Next
         ' An empty table list means the open step never succeeded, so focus moves to Button57 for
         ' the user to open the database first.
@@ -135,7 +135,7 @@ Partial Public Class MainForm
         End If
 
     End Sub
-    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
         On Error Resume Next
         If sqlserverConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
@@ -195,7 +195,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub GroupBox17_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox17_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox17.Resize
         ' With a 650×520 group box, the list view becomes 630×430, the buttons sit at top 485, and
         ' the checkbox at top 495. The checkbox is set 10 pixels lower than the buttons so it
         ' lines up with them vertically.
@@ -222,14 +222,14 @@ Partial Public Class MainForm
         CheckBox9.Top = GroupBox8.Height - 25
 
     End Sub
-    Private Sub TabPage16_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabPage16_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage16.Resize
         ' Same 350 by 80 margins for the third tab. GroupBox20_Resize then lays out ListView9 and
         ' its buttons.
         GroupBox20.Width = TabPage16.Width - 350
         GroupBox20.Height = TabPage16.Height - 80
     End Sub
 
-    Private Sub GroupBox20_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox20_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox20.Resize
         ListView9.Width = GroupBox20.Width - 20
         ListView9.Height = GroupBox20.Height - 90
         Button60.Top = GroupBox20.Height - 35
@@ -239,7 +239,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button59_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button59_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button59.Click
         On Error Resume Next
         ' Server, port, user name and database name are required. TextBox44 goes into the
         ' connection unchecked, so it may be empty.
@@ -336,7 +336,7 @@ Partial Public Class MainForm
         reader.Close()
         cmd.Dispose()
     End Sub
-    Private Sub Button58_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button58_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button58.Click
         On Error Resume Next
         ' An empty table list means no database was opened, so focus goes to the open button.
         If Me.ComboBox36.Items.Count = 0 Then
@@ -402,7 +402,7 @@ Partial Public Class MainForm
         reader.Close()
         cmd.Dispose()
     End Sub
-    Private Sub Button68_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button68_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button68.Click
         On Error Resume Next
 
 
@@ -491,7 +491,7 @@ Partial Public Class MainForm
         End If
 
     End Sub
-    Private Sub Button67_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button67_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button67.Click
         On Error Resume Next
         If Me.ComboBox47.Items.Count = 0 Then
             MsgBox("未获取数据表，请先打开数据库获取数据表。", MsgBoxStyle.Information, "提示")

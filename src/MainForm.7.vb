@@ -11,7 +11,7 @@ Partial Public Class MainForm
     ''' skipped rather than ending the handler, so execution carries on toward the lines that
     ''' restore Button71 and the status labels.
     ''' </summary>
-    Private Sub Button71_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button71_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button71.Click
         On Error Resume Next
         If ComboBox51.Text = "" Then
             MsgBox("请先选择数据表，然后再设置数据字段！", MsgBoxStyle.Information, "提示")
@@ -112,7 +112,7 @@ Partial Public Class MainForm
     ''' chosen. It then hands the open connection to the TestDb dialog through its testmyconn field
     ''' and shows that dialog modally, so this form waits until it closes.
     ''' </summary>
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         On Error Resume Next
         If mysqlConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
@@ -150,7 +150,7 @@ Partial Public Class MainForm
     ''' (ComboBox46) becomes the row text, the content (ComboBox45) becomes the subitem, and the ID
     ''' column (ComboBox52) is both the Tag and the sort key.
     ''' </summary>
-    Private Sub Button66_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button66_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button66.Click
         On Error Resume Next
         If ComboBox47.Text = "" Then
             MsgBox("请先选择数据表，然后再设置数据字段！", MsgBoxStyle.Information, "提示")
@@ -235,7 +235,7 @@ Partial Public Class MainForm
     ''' Keeps TextBox57 filling its group box with fixed margins. A 400×300 group box gives a
     ''' 380×270 text box.
     ''' </summary>
-    Private Sub GroupBox5_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox5_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox5.Resize
         TextBox57.Width = GroupBox5.Width - 20
         TextBox57.Height = GroupBox5.Height - 30
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class MainForm
     ''' keyword tab loading stored from column 0. The id is used to load the record into the edit
     ''' fields, and the form switches into edit mode.
     ''' </summary>
-    Private Sub ListView22_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListView22_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView22.DoubleClick
         If ListView22.SelectedItems.Count = 0 Then
             Exit Sub
         End If
@@ -303,7 +303,7 @@ Partial Public Class MainForm
     ''' lists from the local database through db_record, so changes made elsewhere show up on the
     ''' next visit.
     ''' </summary>
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         On Error Resume Next
         Select Case TabControl1.SelectedIndex - 1
             Case 0
@@ -479,13 +479,13 @@ Partial Public Class MainForm
     ''' Button40 with ListView2, Button43 with ListView6, Button64 with ListView10 and Button62 with
     ''' ListView9.
     ''' </summary>
-    Private Sub Button53_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button53_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button53.Click
         BaseFun.SelectAll(Button53, ListView8)
     End Sub
     Private Sub Button48_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button48.Click
         BaseFun.SelectAll(Button48, ListView7)
     End Sub
-    Private Sub Button69_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button69_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button69.Click
         BaseFun.SelectAll(Button69, ListView11)
     End Sub
     Private Sub Button40_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button40.Click
@@ -495,10 +495,10 @@ Partial Public Class MainForm
     Private Sub Button43_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button43.Click
         BaseFun.SelectAll(Button43, ListView6)
     End Sub
-    Private Sub Button64_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button64_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button64.Click
         BaseFun.SelectAll(Button64, ListView10)
     End Sub
-    Private Sub Button62_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button62_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button62.Click
         BaseFun.SelectAll(Button62, ListView9)
     End Sub
     ''' <summary>
@@ -515,25 +515,25 @@ Partial Public Class MainForm
         BaseFun.GetContent1(ListView7, ComboBox24.Text, ComboBox23.Text)
         Button47.Enabled = True
     End Sub
-    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
         BaseFun.DelListDb(ListView8, "delete * from content where id =")
     End Sub
-    Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button61.Click
         BaseFun.DelListDb(ListView9, "delete * from content where id =")
     End Sub
-    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button54.Click
         ' Same pattern for ListView8, using ComboBox26 and ComboBox25.
         Button54.Enabled = False
         BaseFun.GetContent1(ListView8, ComboBox26.Text, ComboBox25.Text)
         Button54.Enabled = True
     End Sub
-    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button63.Click
         ' Same pattern for ListView9, using ComboBox43 and ComboBox42.
         Button63.Enabled = False
         BaseFun.GetContent1(ListView9, ComboBox43.Text, ComboBox42.Text)
         Button63.Enabled = True
     End Sub
-    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button60.Click
         ' This button only shows a message and performs no action.
         MsgBox("免费版不支持此功能，请升级正式版！", MsgBoxStyle.Information, "提示")
     End Sub

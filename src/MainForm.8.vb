@@ -16,7 +16,7 @@ Partial Public Class MainForm
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
         On Error Resume Next
         FolderBrowserDialog1.Description = "选择一个目标文件夹,软件将导入该文件夹下的所有txt文件,文件名为采集规则的标题,文件内容为采集规则的内容。"
         ' Clearing the path first lets the test on strFilePath tell a cancelled dialog from a

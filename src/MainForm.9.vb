@@ -28,7 +28,7 @@ Partial Public Class [MainForm]
     Private Delegate Sub SetTextDelegate1(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String)
 
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         ' Any runtime error skips to the next statement, so a failing rule does not stop the loop
         ' and the completion message is still shown.
         On Error Resume Next
@@ -127,22 +127,22 @@ Partial Public Class [MainForm]
 
     End Sub
 
-    Private Sub 常规挖掘ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 常规挖掘ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 常规挖掘ToolStripMenuItem.Click
     End Sub
 
-    Private Sub 官方网站_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 官方网站_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 官方网站.Click
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub 关于软件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 关于软件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关于软件.Click
         About.ShowDialog()
     End Sub
 
-    Private Sub 软件基本设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 软件基本设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 软件基本设置ToolStripMenuItem.Click
         BaseSetting.ShowDialog()
     End Sub
 
-    Private Sub 在线升级_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 在线升级_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 在线升级.Click
         On Error Resume Next
 
         ' Only a Yes answer launches the updater and closes the form.
@@ -159,15 +159,15 @@ Partial Public Class [MainForm]
 
     End Sub
 
-    Private Sub 系统基本设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 系统基本设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 系统基本设置ToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub chkpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         About.Show()
     End Sub
 
-    Private Sub chkalexa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkalexa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Me.Close()
     End Sub
 

@@ -15,6 +15,11 @@ Partial Public Class MainForm
     Private listrule As List(Of String) = New List(Of String)
     Private listrulestat As Dictionary(Of String, Integer) = New Dictionary(Of String, Integer)
 
+    Private t1, t2, t3, t4, t5, t6, t7, t8, t9, t10 As System.Threading.Thread
+
+    'shell32 exists only on Windows; elsewhere the call fails and its caller passes over it.
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+
     ''' <summary>
     ''' InitializeComponent must run first so the designer-built controls exist before anything
     ''' touches them.
@@ -36,6 +41,10 @@ Partial Public Class MainForm
             ' throws.
             MyBase.Dispose(disposing)
         End Try
+    End Sub
+
+    Private Sub BackgroundProcessKws()
+        Throw New NotImplementedException()
     End Sub
 
 End Class

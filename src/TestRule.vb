@@ -1,0 +1,9 @@
+''' <summary>
+''' Shows the charsets and the list-page addresses that CheckRule expands from a rule.
+''' </summary>
+Public Class TestRule
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class
