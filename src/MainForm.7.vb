@@ -253,7 +253,6 @@ Partial Public Class MainForm
         ' as it is.
         If myConn.State = ConnectionState.Closed Then myConn.Open()
         Dim id As Integer = ListView22.SelectedItems(0).Tag
-        Me.txtruleid.Text = id
         Dim sql As String = "select * from ctkws where id = " & id
         Dim dr As OleDb.OleDbDataReader = db_record(sql)
         dr.Read()
@@ -285,12 +284,12 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Returns the keyword panel to add mode. It restores the captions, clears the editable fields
-    ''' and selects the first source. txtruleid, txtkwsid and oldkw are not cleared here.
+    ''' and selects the first source. txtkwsid and oldkw are not cleared here.
     ''' </summary>
     Private Sub Label55_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label55.Click
         Label55.Visible = False
         Button1.Text = "确定添加"
-        GroupBox3.Text = "添加采集规则"
+        GroupBox3.Text = "添加采集关键词"
         txtkw.Text = ""
         txtDate.Text = ""
         txtmaxnum.Text = ""

@@ -94,7 +94,7 @@ Partial Public Class [MainForm]
                         allss = allss & rs("contentbeginhtm") & "//*//" & rs("contentendhtm") & vbCrLf
                         allss = allss & "[/文章内容-" & rs("contentnotin") & "//*//]" & vbCrLf
                         allss = allss & "[文章时间-" & rs("timemustin") & "]" & vbCrLf
-                        allss = allss & rs("contentbeginhtm") & "//*//" & rs("contentendhtm") & vbCrLf
+                        allss = allss & rs("timebeginhtm") & "//*//" & rs("timeendhtm") & vbCrLf
                         allss = allss & "[/文章时间]" & vbCrLf
                         allss = allss & "[文章来源-" & rs("frommustin") & "//*//]" & vbCrLf
                         allss = allss & rs("frombeginhtm") & "//*//" & rs("fromendhtm") & vbCrLf

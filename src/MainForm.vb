@@ -43,6 +43,61 @@ Partial Public Class MainForm
         End Try
     End Sub
 
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+        ' ListView1_DoubleClick rewrites this page and refreshes the browser to show an article.
+        WebBrowser1.Navigate(Application.StartupPath & "\HTMLedit\blankpage2.htm")
+    End Sub
+
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        ' TabControl1 fills the window by docking; each page lays itself out in its own handlers.
+    End Sub
+
+    Private Sub GroupBox23_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox23.Resize
+        ListView12.Width = GroupBox23.Width - 20
+        ListView12.Height = GroupBox23.Height - 70
+        Button77.Top = ListView12.Height + 30
+        Button78.Top = ListView12.Height + 30
+        Button74.Top = ListView12.Height + 30
+    End Sub
+
+    Private Sub TabPage28_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage28.Resize
+        ' The keyword form keeps its 340 pixels on the right of the list.
+        GroupBox25.Width = TabPage28.Width - 350
+        GroupBox25.Height = TabPage28.Height - 10
+        GroupBox26.Left = GroupBox25.Right + 10
+    End Sub
+
+    Private Sub GroupBox25_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox25.Resize
+        ListView14.Width = GroupBox25.Width - 20
+        ListView14.Height = GroupBox25.Height - 95
+        Panel30.Top = ListView14.Bottom + 5
+    End Sub
+
+    Private Sub TabPage29_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPage29.Resize
+        GroupBox28.Width = TabPage29.Width - 350
+        GroupBox28.Height = TabPage29.Height - 10
+        GroupBox29.Left = GroupBox28.Right + 10
+    End Sub
+
+    Private Sub GroupBox28_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox28.Resize
+        ListView15.Width = GroupBox28.Width - 20
+        ListView15.Height = GroupBox28.Height - 70
+        Panel31.Top = ListView15.Bottom + 5
+    End Sub
+
+    Private Sub Panel29_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel29.Resize
+        TextBox61.Width = Panel29.Width - 10
+        WebBrowser2.Width = Panel29.Width - 10
+        WebBrowser2.Height = Panel29.Height - 75
+    End Sub
+
+    Private Sub Panel28_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel28.Resize
+        TextBox62.Width = Panel28.Width - 10
+        WebBrowser3.Width = Panel28.Width - 10
+        WebBrowser3.Height = Panel28.Height - 75
+    End Sub
+
     Private Sub BackgroundProcessKws()
         Throw New NotImplementedException()
     End Sub

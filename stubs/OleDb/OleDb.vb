@@ -199,7 +199,7 @@ Namespace Global.System.Data.OleDb
         ' Whole numbers come back as Integer where they fit, as Jet's Long columns do.
         Friend Shared Function Fit(ByVal v As Object) As Object
             If TypeOf v Is Long AndAlso CLng(v) >= Integer.MinValue AndAlso CLng(v) <= Integer.MaxValue Then Return CInt(v)
-            Return If(v Is Nothing, DBNull.Value, v)
+            Return v
         End Function
 
         Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object

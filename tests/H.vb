@@ -1,0 +1,90 @@
+Imports System.Reflection
+
+''' <summary>
+''' Test helper: the program's main window as the program creates it, an answerer for modal
+''' dialogs (message boxes are recorded and answered, other dialogs get the queued action or
+''' are cancelled) and small ways to raise control events.
+''' </summary>
+Public Module H
+    Public Msgs As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Private ReadOnly Actions As New Queue(Of Action(Of Form))
+    Private WithEvents Poll As Timer
+
+    Public ReadOnly Property Main As Free.MainForm
+        Get
+            Dim f As Free.MainForm = Free.My.MyProject.Forms.MainForm
+            If Not f.Visible Then f.Show() : Application.DoEvents()
+            Return f
+        End Get
+    End Property
+
+    Public Sub Reset()
+        Msgs.Clear() : Actions.Clear() : Answer = DialogResult.OK
+        If Poll Is Nothing Then Poll = New Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+
+    ''' <summary>The next modal dialog that is not a message box is handed to this action.</summary>
+    Public Sub OnDialog(ByVal act As Action(Of Form))
+        Actions.Enqueue(act)
+    End Sub
+
+    ''' <summary>The next file or folder dialog returns this path, as if the user chose it.</summary>
+    Public Sub Choose(ByVal dlg As CommonDialog, ByVal path As String)
+        OnDialog(Sub(f)
+                     If TypeOf dlg Is FolderBrowserDialog Then CType(dlg, FolderBrowserDialog).SelectedPath = path Else CType(dlg, FileDialog).FileName = path
+                     f.DialogResult = DialogResult.OK
+                 End Sub)
+    End Sub
+
+    Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse f.Tag Is "done" Then Continue For
+            Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If text IsNot Nothing Then
+                Msgs.Add(CStr(text.GetValue(f)))
+                f.Tag = "done" : f.DialogResult = Answer
+            ElseIf Actions.Count > 0 Then
+                f.Tag = "done" : Actions.Dequeue()(f)
+            Else
+                f.Tag = "done" : f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds; fails after the given seconds.</summary>
+    Public Sub Wait(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until cond()
+            If Now > until Then Throw New Exception("timed out waiting")
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Public Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    Public Sub DoubleClick(ByVal lv As ListView, ByVal index As Integer)
+        lv.SelectedItems.Clear() : lv.Items(index).Selected = True
+        Raise(lv, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    Public Sub NodeClick(ByVal tv As TreeView, ByVal index As Integer)
+        Raise(tv, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv.Nodes(index), MouseButtons.Left, 1, 0, 0))
+    End Sub
+
+    Public Sub Check(ByVal cond As Boolean, ByVal what As String)
+        If Not cond Then Throw New Exception(what)
+    End Sub
+
+    Public Sub Eq(ByVal expected As Object, ByVal actual As Object, ByVal what As String)
+        If Not Object.Equals(CStr(expected), CStr(actual)) Then Throw New Exception(what & ": expected [" & CStr(expected) & "] got [" & CStr(actual) & "]")
+    End Sub
+
+    ''' <summary>The last message box text, which must contain the given text.</summary>
+    Public Sub Said(ByVal text As String)
+        Check(Msgs.Count > 0 AndAlso Msgs(Msgs.Count - 1).Contains(text), "expected message [" & text & "], got [" & String.Join(" | ", Msgs) & "]")
+    End Sub
+End Module
