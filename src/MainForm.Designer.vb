@@ -1742,7 +1742,7 @@ Partial Class MainForm
         Me.Panel16.Controls.AddRange(New Control() {Me.GroupBox12})
         Me.Panel16.Dock = DockStyle.Right
         Me.Panel16.Location = New Point(0, 0)
-        Me.Panel16.Size = New Size(400, 560)
+        Me.Panel16.Size = New Size(370, 560)
         Me.GroupBox12.Controls.AddRange(New Control() {Me.WebBrowser1, Me.olddoctitle, Me.txtdocid, Me.Button36, Me.Label72, Me.TextBox24, Me.Label71, Me.TextBox25, Me.Label70, Me.TextBox23, Me.Label69, Me.TextBox14, Me.Label58, Me.TextBox2, Me.Label57})
         Me.GroupBox12.Location = New Point(5, 5)
         Me.GroupBox12.Size = New Size(390, 540)
@@ -1752,36 +1752,36 @@ Partial Class MainForm
         Me.Label57.Size = New Size(70, 12)
         Me.Label57.Text = "文章标题："
         Me.TextBox2.Location = New Point(80, 21)
-        Me.TextBox2.Size = New Size(300, 21)
+        Me.TextBox2.Size = New Size(270, 21)
         Me.Label58.AutoSize = True
         Me.Label58.Location = New Point(10, 55)
         Me.Label58.Size = New Size(70, 12)
         Me.Label58.Text = "文章来源："
         Me.TextBox14.Location = New Point(80, 51)
-        Me.TextBox14.Size = New Size(300, 21)
+        Me.TextBox14.Size = New Size(270, 21)
         Me.Label69.AutoSize = True
         Me.Label69.Location = New Point(10, 85)
         Me.Label69.Size = New Size(70, 12)
         Me.Label69.Text = "文章作者："
         Me.TextBox23.Location = New Point(80, 81)
-        Me.TextBox23.Size = New Size(300, 21)
+        Me.TextBox23.Size = New Size(270, 21)
         Me.Label70.AutoSize = True
         Me.Label70.Location = New Point(10, 115)
         Me.Label70.Size = New Size(70, 12)
         Me.Label70.Text = "发布时间："
         Me.TextBox25.Location = New Point(80, 111)
-        Me.TextBox25.Size = New Size(300, 21)
+        Me.TextBox25.Size = New Size(270, 21)
         Me.Label71.AutoSize = True
         Me.Label71.Location = New Point(10, 145)
         Me.Label71.Size = New Size(70, 12)
         Me.Label71.Text = "采集时间："
         Me.TextBox24.Location = New Point(80, 141)
-        Me.TextBox24.Size = New Size(300, 21)
+        Me.TextBox24.Size = New Size(270, 21)
         Me.Label72.AutoSize = True
         Me.Label72.Location = New Point(10, 175)
         Me.Label72.Size = New Size(70, 12)
         Me.Label72.Text = "文章内容："
-        Me.Button36.Location = New Point(290, 165)
+        Me.Button36.Location = New Point(260, 165)
         Me.Button36.Size = New Size(90, 25)
         Me.Button36.Text = "保存修改"
         Me.txtdocid.Location = New Point(150, 165)
@@ -1790,8 +1790,8 @@ Partial Class MainForm
         Me.olddoctitle.Location = New Point(200, 165)
         Me.olddoctitle.Size = New Size(40, 21)
         Me.olddoctitle.Visible = False
-        Me.WebBrowser1.Location = New Point(10, 195)
-        Me.WebBrowser1.Size = New Size(370, 330)
+        Me.WebBrowser1.Location = New Point(10, 230)
+        Me.WebBrowser1.Size = New Size(340, 300)
         Me.Panel15.Controls.AddRange(New Control() {Me.GroupBox9, Me.Button14, Me.ComboBox2, Me.Label24, Me.ComboBox17, Me.Label9})
         Me.Panel15.Dock = DockStyle.Fill
         Me.Label9.AutoSize = True
@@ -1799,16 +1799,16 @@ Partial Class MainForm
         Me.Label9.Size = New Size(40, 12)
         Me.Label9.Text = "分类："
         Me.ComboBox17.Location = New Point(50, 9)
-        Me.ComboBox17.Size = New Size(130, 20)
+        Me.ComboBox17.Size = New Size(110, 20)
         Me.Label24.AutoSize = True
-        Me.Label24.Location = New Point(190, 13)
+        Me.Label24.Location = New Point(165, 13)
         Me.Label24.Size = New Size(40, 12)
         Me.Label24.Text = "时间："
         Me.ComboBox2.Items.AddRange(New Object() {"所有时间", "今天", "最近三天", "最近一周", "最近一月"})
-        Me.ComboBox2.Location = New Point(230, 9)
-        Me.ComboBox2.Size = New Size(110, 20)
-        Me.Button14.Location = New Point(350, 7)
-        Me.Button14.Size = New Size(80, 25)
+        Me.ComboBox2.Location = New Point(200, 9)
+        Me.ComboBox2.Size = New Size(95, 20)
+        Me.Button14.Location = New Point(300, 7)
+        Me.Button14.Size = New Size(60, 25)
         Me.Button14.Text = "查询"
         Me.GroupBox9.Controls.AddRange(New Control() {Me.Button17, Me.Button35, Me.Button15, Me.Button18, Me.Button19, Me.GroupBox16, Me.ListView1})
         Me.GroupBox9.Location = New Point(5, 40)

@@ -40,6 +40,7 @@ Public Module H
     Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse f.Tag Is "done" Then Continue For
+            AddHandler f.FormClosed, Sub() f.Tag = Nothing
             Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
                 Msgs.Add(CStr(text.GetValue(f)))
