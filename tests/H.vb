@@ -19,6 +19,14 @@ Public Module H
         End Get
     End Property
 
+    ''' <summary>Closes what a failed test may have left open, so the next test starts clean.</summary>
+    Public Sub Cleanup()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is Free.MainForm Then f.Close()
+        Next
+        Application.DoEvents()
+    End Sub
+
     Public Sub Reset()
         Msgs.Clear() : Actions.Clear() : Answer = DialogResult.OK
         If Poll Is Nothing Then Poll = New Timer With {.Interval = 50, .Enabled = True}
@@ -46,7 +54,12 @@ Public Module H
                 Msgs.Add(CStr(text.GetValue(f)))
                 f.Tag = "done" : f.DialogResult = Answer
             ElseIf Actions.Count > 0 Then
-                f.Tag = "done" : Actions.Dequeue()(f)
+                f.Tag = "done"
+                Try
+                    Actions.Dequeue()(f)
+                Catch ex As Exception
+                    Msgs.Add("dialog action failed: " & ex.Message) : f.DialogResult = DialogResult.Cancel
+                End Try
             Else
                 f.Tag = "done" : f.DialogResult = DialogResult.Cancel
             End If

@@ -25,6 +25,8 @@ Public Class Runner
                     failed += 1
                     Dim inner As Exception = If(ex.InnerException, ex)
                     Console.WriteLine("FAIL " & name & ": " & inner.Message & vbLf & inner.StackTrace)
+                Finally
+                    H.Cleanup()
                 End Try
             Next
         Next
