@@ -255,9 +255,9 @@ Public Class TestDb
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The form is hidden rather than closed, so this instance and its loaded list remain
-        ' available.
-        Me.Hide()
+        ' Setting the result ends the dialog (Hide left the main window disabled under Mono); the form
+        ' is not disposed, so this instance and its loaded list remain available.
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
 End Class
