@@ -98,8 +98,4 @@ Partial Public Class MainForm
         WebBrowser3.Height = Panel28.Height - 75
     End Sub
 
-    Private Sub BackgroundProcessKws()
-        Throw New NotImplementedException()
-    End Sub
-
 End Class
