@@ -248,11 +248,9 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Expands every list-page entry in ListView5 into the concrete addresses it stands for and
-    ''' shows them in TestRule's tree. ComboBox70 and ComboBox18 are copied into TestRule first. A
-    ''' single page is added as it is. A ranged entry keeps the text before its first "(" as the
-    ''' template, and its "[#]" is replaced by each value of the range. The range is read from the
-    ''' dash-separated value that GetMemo returns for the "(" and ")" delimiters.
+    ''' Expands every list-page entry in ListView5 into the concrete addresses it stands for
+    ''' (ListUrls) and shows them in TestRule's tree. ComboBox70 and ComboBox18 are copied into
+    ''' TestRule first.
     ''' </summary>
     Private Sub CheckRule()
         On Error Resume Next
@@ -272,84 +270,95 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim arr, arr2
-        Dim Str, ChangeStrs, Memo As String
         Dim i As Integer
-        Dim Beg, Ends, d, f As Integer
-        Dim rs As Boolean
-        Dim addstr As String
-        Dim p As Integer
 
         TestRule.TextBox7.Text = Me.ComboBox70.Text.Trim
         TestRule.TextBox8.Text = Me.ComboBox18.Text.Trim
         TestRule.TreeView1.Nodes.Clear()
 
         For i = 0 To Me.ListView5.Items.Count - 1
-            If Me.ListView5.Items(i).SubItems(1).Text = "单页" Then
-                TestRule.TreeView1.Nodes.Add(Me.ListView5.Items(i).Text)
-            Else
-
-                arr = Split(Me.ListView5.Items(i).Text, "(")
-                Str = arr(0)
-                Memo = BaseFun.GetMemo(Me.ListView5.Items(i).Text, "(", ")")
-
-                ' Fields of the range: type, start, end, then for the numeric type a step and a
-                ' padding flag. These fields are converted implicitly on assignment to the Integer
-                ' and Boolean variables.
-                arr2 = Split(Memo, "-")
-                Beg = arr2(1)
-                Ends = arr2(2)
-
-                ' Type 0 is a numeric range with step and optional zero padding; any other type is
-                ' a character-code range.
-                If CInt(arr2(0)) = 0 Then
-
-                    f = arr2(3)
-                    ' Only the exact lowercase text "false" turns padding off; any other value
-                    ' turns it on.
-                    If arr2(4) = "false" Then ''不补零
-                        rs = False
-                    Else
-                        rs = True
-                    End If
-                    ' With start 2, end 10 and step 4, the values are 2, 6 and 10.
-                    For d = Beg To Ends Step f
-                        addstr = ""
-                        p = 0
-                        ' Padding widens each number to the digit count of the end value. With end
-                        ' 100 and d = 7, p = 3 - 1 = 2, so "[#]" in list_[#].html becomes 007 and
-                        ' the address is list_007.html.
-                        If Len(CStr(d)) < Len(CStr(Ends)) Then
-                            p = Len(CStr(Ends)) - Len(CStr(d))
-                        End If
-                        If rs = True Then
-                            For h As Integer = 1 To p
-                                addstr = addstr & "0"
-                            Next
-                        End If
-                        ChangeStrs = Str.Replace("[#]", addstr & d)
-                        TestRule.TreeView1.Nodes.Add(ChangeStrs)
-                        Application.DoEvents()
-                    Next
-
-                Else
-
-
-                    ' Start and end are character codes taken one by one, with no step or padding;
-                    ' 65 to 67 gives the addresses with A, B and C in place of "[#]".
-                    For d = Beg To Ends
-                        ChangeStrs = Str.Replace("[#]", Chr(d))
-                        TestRule.TreeView1.Nodes.Add(ChangeStrs)
-                        Application.DoEvents()
-                    Next
-
-                End If
-
-            End If
-
-
+            For Each u As String In ListUrls(Me.ListView5.Items(i).Text, Me.ListView5.Items(i).SubItems(1).Text = "单页")
+                TestRule.TreeView1.Nodes.Add(u)
+            Next
         Next
         ' Shown modally, so CheckRule returns only after the preview is closed.
         TestRule.ShowDialog()
     End Sub
+
+    ''' <summary>
+    ''' The addresses one list-page entry stands for. A single page is taken as it is. A ranged
+    ''' entry keeps the text before its first "(" as the template, and its "[#]" is replaced by
+    ''' each value of the range. The range is read from the dash-separated value that GetMemo
+    ''' returns for the "(" and ")" delimiters.
+    ''' </summary>
+    Private Function ListUrls(ByVal url As String, ByVal onepage As Boolean) As List(Of String)
+        On Error Resume Next
+        Dim arr, arr2
+        Dim Str, ChangeStrs, Memo As String
+        Dim Beg, Ends, d, f As Integer
+        Dim rs As Boolean
+        Dim addstr As String
+        Dim p As Integer
+
+        ListUrls = New List(Of String)
+        If onepage Then
+            ListUrls.Add(url)
+        Else
+
+            arr = Split(url, "(")
+            Str = arr(0)
+            Memo = BaseFun.GetMemo(url, "(", ")")
+
+            ' Fields of the range: type, start, end, then for the numeric type a step and a
+            ' padding flag. These fields are converted implicitly on assignment to the Integer
+            ' and Boolean variables.
+            arr2 = Split(Memo, "-")
+            Beg = arr2(1)
+            Ends = arr2(2)
+
+            ' Type 0 is a numeric range with step and optional zero padding; any other type is
+            ' a character-code range.
+            If CInt(arr2(0)) = 0 Then
+
+                f = arr2(3)
+                ' Only the exact lowercase text "false" turns padding off; any other value
+                ' turns it on.
+                If arr2(4) = "false" Then ''不补零
+                    rs = False
+                Else
+                    rs = True
+                End If
+                ' With start 2, end 10 and step 4, the values are 2, 6 and 10.
+                For d = Beg To Ends Step f
+                    addstr = ""
+                    p = 0
+                    ' Padding widens each number to the digit count of the end value. With end
+                    ' 100 and d = 7, p = 3 - 1 = 2, so "[#]" in list_[#].html becomes 007 and
+                    ' the address is list_007.html.
+                    If Len(CStr(d)) < Len(CStr(Ends)) Then
+                        p = Len(CStr(Ends)) - Len(CStr(d))
+                    End If
+                    If rs = True Then
+                        For h As Integer = 1 To p
+                            addstr = addstr & "0"
+                        Next
+                    End If
+                    ChangeStrs = Str.Replace("[#]", addstr & d)
+                    ListUrls.Add(ChangeStrs)
+                Next
+
+            Else
+
+
+                ' Start and end are character codes taken one by one, with no step or padding;
+                ' 65 to 67 gives the addresses with A, B and C in place of "[#]".
+                For d = Beg To Ends
+                    ChangeStrs = Str.Replace("[#]", Chr(d))
+                    ListUrls.Add(ChangeStrs)
+                Next
+
+            End If
+
+        End If
+    End Function
 End Class
