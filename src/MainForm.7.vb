@@ -352,10 +352,11 @@ Partial Public Class MainForm
 
                 Dim sql2 As String = "select id,title from wyc order by id desc"
                 Dim dr2 As OleDb.OleDbDataReader = db_record(sql2)
-                ' Only ComboBox59 is cleared before this loop. The five other combos receive the
+                ' All six scheme combos are cleared before this loop. The five other combos receive the
                 ' same titles in the same loop, so when ComboBox59 has items, each of them has at
                 ' least one to select.
                 ComboBox59.Items.Clear()
+                ComboBox5.Items.Clear() : ComboBox6.Items.Clear() : ComboBox22.Items.Clear() : ComboBox44.Items.Clear() : ComboBox48.Items.Clear()
                 Do While dr2.Read()
                     ComboBox59.Items.Add(dr2.Item(1))
                     ComboBox5.Items.Add(dr2.Item(1))

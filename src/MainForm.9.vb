@@ -218,6 +218,7 @@ Partial Public Class [MainForm]
                         ' reloading from the database.
                         ListView15.Items.Add(vfrom)
                         ListView15.Items(ListView15.Items.Count - 1).SubItems.Add(vto)
+                        ListView15.Items(ListView15.Items.Count - 1).Tag = DbFun.db_maxid("badkws", "id")
                     End If
                 End If
             Next
