@@ -89,6 +89,31 @@ Public Module H
         Raise(tv, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(tv.Nodes(index), MouseButtons.Left, 1, 0, 0))
     End Sub
 
+    ''' <summary>The repository folder (the one holding stubs/), found above the test program.</summary>
+    Public Function Root() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(d, "stubs"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c, "\"c))
+        Loop
+        Return d
+    End Function
+
+    ''' <summary>Starts a stand-in that .ci/run builds under stubs/, e.g. "WebServer/bin/Debug/net48/WebServer.exe".</summary>
+    Public Function StartStub(ByVal exe As String, ByVal args As String) As Process
+        Return Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Root(), "stubs", exe) & """ " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    End Function
+
+    ''' <summary>The first column of the first row of a query on the program's database, or "".</summary>
+    Public Function Q(ByVal sql As String) As String
+        Using r = Free.LinkBase.DbFun.db_record(sql)
+            Return If(r.Read(), r(0) & "", "")
+        End Using
+    End Function
+
+    Public Function Row(ByVal lv As ListView, ByVal text As String) As Integer
+        Return lv.Items.IndexOf(lv.Items.Cast(Of ListViewItem).FirstOrDefault(Function(x) x.Text = text))
+    End Function
+
     Public Sub Check(ByVal cond As Boolean, ByVal what As String)
         If Not cond Then Throw New Exception(what)
     End Sub

@@ -112,12 +112,7 @@ Public Class KwsTests
 
     ' The web stand-in (built by .ci/run) on tests/data/web; articles of earlier runs removed.
     Private Function StartWeb() As Process
-        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(d, "data", "web"))
-            d = Path.GetDirectoryName(d.TrimEnd("/"c, "\"c))
-        Loop
-        Dim exe As String = Path.Combine(d, "..", "stubs", "WebServer", "bin", "Debug", "net48", "WebServer.exe")
-        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 18089 """ & Path.Combine(d, "data", "web") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p = H.StartStub("WebServer/bin/Debug/net48/WebServer.exe", "18089 """ & Path.Combine(H.Root(), "tests", "data", "web") & """")
         H.Wait(Function()
                    Try
                        Using c As New Net.Sockets.TcpClient("127.0.0.1", 18089)

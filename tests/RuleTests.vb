@@ -7,12 +7,7 @@ Public Class RuleTests
 
     ' Starts the web stand-in on data/web and waits until it answers.
     Private Function Serve() As Process
-        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until Directory.Exists(Path.Combine(dir, "data", "web"))
-            dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
-        Loop
-        Dim exe As String = Path.Combine(dir, "..", "stubs", "WebServer", "bin", "Debug", "net48", "WebServer.exe")
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 18090 """ & Path.Combine(dir, "data", "web") & """") With {.UseShellExecute = False})
+        Dim p As Process = H.StartStub("WebServer/bin/Debug/net48/WebServer.exe", "18090 """ & Path.Combine(H.Root(), "tests", "data", "web") & """")
         H.Wait(Function()
                    Try
                        Return New Net.WebClient().DownloadData(Site & "k1.htm").Length > 0

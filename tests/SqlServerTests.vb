@@ -9,12 +9,7 @@ Public Class SqlServerTests
         Implements IDisposable
         ReadOnly db As String = Path.GetTempFileName(), p As Process
         Sub New()
-            Dim root = AppDomain.CurrentDomain.BaseDirectory
-            Do Until Directory.Exists(Path.Combine(root, "stubs"))
-                root = Path.GetDirectoryName(root.TrimEnd("/"c, "\"c))
-            Loop
-            Dim exe = """" & Path.Combine(root, "stubs/SqlServer/bin/Debug/net48/SqlServer.exe") & """ "
-            Dim run = Function(a As String) Process.Start(New ProcessStartInfo("mono", exe & a) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim run = Function(a As String) H.StartStub("SqlServer/bin/Debug/net48/SqlServer.exe", a)
             run("--exec " & db & " """ & Table & """").WaitForExit()
             p = run("14331 sa Passw0rd " & db)
             p.StandardOutput.ReadLine() ' listening on …

@@ -3,18 +3,6 @@ Imports Free.LinkBase
 ' Local store: keywords, rules, rule files, collected articles and the lists the tabs load.
 Public Class StoreTests
 
-    Private Shared Function Q(sql As String) As String
-        Using r = DbFun.db_record(sql)
-            Return If(r.Read(), r(0) & "", "")
-        End Using
-    End Function
-
-    Private Shared Function Row(lv As ListView, text As String) As Integer
-        For i = 0 To lv.Items.Count - 1
-            If lv.Items(i).Text = text Then Return i
-        Next
-        Return -1
-    End Function
 
     Private Shared Function Texts(lv As ListView) As String
         Return String.Join(",", lv.Items.Cast(Of ListViewItem).Select(Function(x) x.Text))

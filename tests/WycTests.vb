@@ -4,15 +4,6 @@ Imports Free.LinkBase
 Public Class WycTests
     Private Shared f As Free.MainForm, d As String
 
-    Private Shared Function Q(sql As String) As String
-        Using r = DbFun.db_record(sql)
-            Return If(r.Read(), r(0) & "", "")
-        End Using
-    End Function
-
-    Private Shared Function Row(lv As ListView, text As String) As Integer
-        Return lv.Items.IndexOf(lv.Items.Cast(Of ListViewItem).FirstOrDefault(Function(x) x.Text = text))
-    End Function
 
     Private Shared Sub CheckOnly(lv As ListView, ParamArray t As String())
         For Each it As ListViewItem In lv.Items : it.Checked = t.Contains(it.Text) : Next
