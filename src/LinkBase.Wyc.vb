@@ -4,31 +4,8 @@ Imports System.Text.RegularExpressions
 
 Namespace LinkBase
 
-    ' 伪原创: applies a scheme (wyc) to an article; queries on the program's database with ? values.
+    ' 伪原创: applies a scheme (wyc) to an article; reads the program's database.
     Public Module WycFun
-
-        ' Like db_record, with the ? markers bound to args in order.
-        Public Function db_query(sql As String, ParamArray args() As Object) As OleDbDataReader
-            Dim c As OleDbConnection = NewConn()
-            c.Open()
-            Try
-                Dim cmd As New OleDbCommand(sql, c)
-                For Each a As Object In args
-                    cmd.Parameters.AddWithValue("?", a)
-                Next
-                Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
-            Catch
-                c.Close()
-                Throw
-            End Try
-        End Function
-
-        ' Runs a statement; True when it returns a row.
-        Public Function db_exec(sql As String, ParamArray args() As Object) As Boolean
-            Using r As OleDbDataReader = db_query(sql, args)
-                Return r.Read()
-            End Using
-        End Function
 
         ' Applies the scheme named schemeTitle: the replacement words (badkws) in the content when rpcontent is 1 and in
         ' the title when rptitle is 1; with usemykws, each keyword of the classes in mykwsclass found in the content

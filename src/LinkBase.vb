@@ -163,27 +163,35 @@ Namespace LinkBase
         End Function
 
         ''' <summary>An open reader; closing it closes its connection.</summary>
-        Public Function db_record(ByVal sql As String) As OleDbDataReader
+        ''' <summary>An open reader over sql, its ? markers bound to args in order.</summary>
+        Public Function db_record(ByVal sql As String, ByVal ParamArray args() As Object) As OleDbDataReader
             Dim c As OleDbConnection = NewConn()
             c.Open()
             Try
-                Return New OleDbCommand(sql, c).ExecuteReader(CommandBehavior.CloseConnection)
+                Return Command(sql, c, args).ExecuteReader(CommandBehavior.CloseConnection)
             Catch
                 c.Close()
                 Throw
             End Try
         End Function
 
-        Public Sub db_do(ByVal sql As String)
+        Public Sub db_do(ByVal sql As String, ByVal ParamArray args() As Object)
             Using c As OleDbConnection = NewConn()
                 c.Open()
-                Call New OleDbCommand(sql, c).ExecuteNonQuery()
+                Command(sql, c, args).ExecuteNonQuery()
             End Using
         End Sub
 
+        Private Function Command(ByVal sql As String, ByVal c As OleDbConnection, ByVal args() As Object) As OleDbCommand
+            Command = New OleDbCommand(sql, c)
+            For Each a As Object In args
+                Command.Parameters.AddWithValue("?", a)
+            Next
+        End Function
+
         ''' <summary>True when the query returns a row.</summary>
-        Public Function db_check(ByVal sql As String) As Boolean
-            Using r As OleDbDataReader = db_record(sql)
+        Public Function db_check(ByVal sql As String, ByVal ParamArray args() As Object) As Boolean
+            Using r As OleDbDataReader = db_record(sql, args)
                 Return r.Read()
             End Using
         End Function

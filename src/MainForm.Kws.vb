@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.Threading
 Imports kwspider.kwspider
 Imports kwspider.Spider
@@ -53,19 +52,10 @@ Partial Public Class MainForm
             If chkkwsmustover AndAlso GetText(body).Length <= chkkwsmustoversize Then Continue For
             SyncLock listkws
                 If run <> kwsrun Then Exit Sub
-                Using c As OleDbConnection = NewConn()
-                    c.Open()
-                    Dim cmd As New OleDbCommand("select id from content where title = ?", c)
-                    cmd.Parameters.AddWithValue("?", title)
-                    If cmd.ExecuteScalar() Is Nothing Then
-                        cmd = New OleDbCommand("insert into content (title,content,cls,fromwhere,adddt) values (?,?,?,?,?)", c)
-                        For Each v As Object In New Object() {title, body, cls, url, Now}
-                            cmd.Parameters.AddWithValue("?", v)
-                        Next
-                        cmd.ExecuteNonQuery()
-                        listkwsstat(kw) += 1
-                    End If
-                End Using
+                If Not db_check("select id from content where title = ?", title) Then
+                    db_do("insert into content (title,content,cls,fromwhere,adddt) values (?,?,?,?,?)", title, body, cls, url, Now)
+                    listkwsstat(kw) += 1
+                End If
             End SyncLock
         Next
     End Sub

@@ -136,17 +136,8 @@ Partial Public Class MainForm
         ' timemustin is ComboBox19's index: 1 (必须有时间) drops an article without a time.
         If f("title") = "" Or (r("timemustin") = "1" And f("time") = "") Then Exit Sub
         SyncLock listrulestat
-            Using c As OleDbConnection = NewConn()
-                c.Open()
-                Dim cmd As New OleDbCommand("select count(*) from content where title = ?", c)
-                cmd.Parameters.AddWithValue("?", f("title"))
-                If cmd.ExecuteScalar() > 0 Then Exit Sub
-                cmd = New OleDbCommand("insert into content (title,content,cls,dt,fromwhere,author,adddt) values (?,?,?,?,?,?,?)", c)
-                For Each v As Object In New Object() {f("title"), f("content"), r("saveclass"), f("time"), f("from"), f("author"), Now}
-                    cmd.Parameters.AddWithValue("?", v)
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
+            If db_check("select id from content where title = ?", f("title")) Then Exit Sub
+            db_do("insert into content (title,content,cls,dt,fromwhere,author,adddt) values (?,?,?,?,?,?,?)", f("title"), f("content"), r("saveclass"), f("time"), f("from"), f("author"), Now)
             listrulestat(id) += 1
         End SyncLock
     End Sub

@@ -60,7 +60,7 @@ Partial Public Class MainForm
     ' The row of table whose id is the Tag of lv's selected item; Nothing when there is none.
     Private Function Picked(lv As ListView, table As String) As OleDbDataReader
         If lv.SelectedItems.Count = 0 Then Return Nothing
-        Picked = db_query("select * from " & table & " where id = ?", lv.SelectedItems(0).Tag)
+        Picked = db_record("select * from " & table & " where id = ?", lv.SelectedItems(0).Tag)
         If Not Picked.Read() Then Picked.Close() : Return Nothing
     End Function
 
@@ -89,17 +89,17 @@ Partial Public Class MainForm
         Dim t As String = TextBox60.Text.Trim, cls As String = "", adding As Boolean = Button75.Text = "确定添加"
         If t = "" Then Tip("必须输入方案名称！") : TextBox60.Focus() : Exit Sub
         ' ids start at 1, so 0 leaves no row out of the duplicate check when adding.
-        If db_exec("select id from wyc where title = ? and id <> ?", t, If(adding, 0, Val(txttitleid.Text))) Then Tip("相同名称的方案已经存在！") : Exit Sub
+        If db_check("select id from wyc where title = ? and id <> ?", t, If(adding, 0, Val(txttitleid.Text))) Then Tip("相同名称的方案已经存在！") : Exit Sub
         For Each it As ListViewItem In ListView13.Items
             cls = cls & IIf(cls = "", "", "|") & it.Text
         Next
         Dim v() As Object = {t, IIf(CheckBox13.Checked, 1, 0), IIf(CheckBox14.Checked, 1, 0), IIf(CheckBox17.Checked, 1, 0), cls}
         If adding Then
-            db_exec("insert into wyc (title,rpcontent,rptitle,usemykws,mykwsclass) values (?,?,?,?,?)", v)
+            db_do("insert into wyc (title,rpcontent,rptitle,usemykws,mykwsclass) values (?,?,?,?,?)", v)
         Else
             ReDim Preserve v(5)
             v(5) = Val(txttitleid.Text)
-            db_exec("update wyc set title=?,rpcontent=?,rptitle=?,usemykws=?,mykwsclass=? where id=?", v)
+            db_do("update wyc set title=?,rpcontent=?,rptitle=?,usemykws=?,mykwsclass=? where id=?", v)
             oldtitle.Text = t
         End If
         LoadWyc()
@@ -175,17 +175,17 @@ Partial Public Class MainForm
         Dim k As String = TextBox63.Text.Trim, r As String = TextBox64.Text.Trim, adding As Boolean = Button91.Text = "确定添加"
         If k = "" Or r = "" Then
             Tip("原词和替换词都必须输入！")
-        ElseIf db_exec("select id from badkws where kws = ? and rpkws = ? and id <> ?", k, r, If(adding, 0, Val(txtbadkwsid.Text))) Then
+        ElseIf db_check("select id from badkws where kws = ? and rpkws = ? and id <> ?", k, r, If(adding, 0, Val(txtbadkwsid.Text))) Then
             Tip("相同的替换词已经存在！")
         ElseIf adding Then
-            db_exec("insert into badkws (kws,rpkws) values (?,?)", k, r)
+            db_do("insert into badkws (kws,rpkws) values (?,?)", k, r)
             With ListView15.Items.Add(k)
                 .SubItems.Add(r)
                 .Tag = db_maxid("badkws", "id")
             End With
             Tip("添加成功！")
         Else
-            db_exec("update badkws set kws=?,rpkws=? where id=?", k, r, Val(txtbadkwsid.Text))
+            db_do("update badkws set kws=?,rpkws=? where id=?", k, r, Val(txtbadkwsid.Text))
             oldbadkws.Text = k
             Fill(ListView15, "select * from badkws order by id desc", "kws", "rpkws")
             Tip("修改成功！")
@@ -218,11 +218,11 @@ Partial Public Class MainForm
         Dim k As String = TextBox65.Text.Trim, u As String = TextBox66.Text.Trim, c As String = ComboBox65.Text.Trim, adding As Boolean = Button88.Text = "确定添加"
         If k = "" Or u = "" Then Tip("关键词和链接地址都必须输入！") : Exit Sub
         If c = "" Then c = "默认分类"
-        If db_exec("select id from mykws where kws = ? and id <> ?", k, If(adding, 0, Val(txtmykwsid.Text))) Then Tip("相同的关键词已经存在！") : Exit Sub
+        If db_check("select id from mykws where kws = ? and id <> ?", k, If(adding, 0, Val(txtmykwsid.Text))) Then Tip("相同的关键词已经存在！") : Exit Sub
         If adding Then
-            db_exec("insert into mykws (kws,url,class) values (?,?,?)", k, u, c)
+            db_do("insert into mykws (kws,url,class) values (?,?,?)", k, u, c)
         Else
-            db_exec("update mykws set kws=?,url=?,class=? where id=?", k, u, c, Val(txtmykwsid.Text))
+            db_do("update mykws set kws=?,url=?,class=? where id=?", k, u, c, Val(txtmykwsid.Text))
         End If
         LoadMykws()
         ComboBox65.Text = c
@@ -263,8 +263,8 @@ Partial Public Class MainForm
         For Each line As String In Split(LoadFile(OpenFileDialog1.FileName), vbCrLf)
             Dim a As String() = (line & "||").Split("|"c)
             ' A known keyword is kept as it is; a missing class is 默认分类.
-            If a(0).Trim <> "" And a(1).Trim <> "" AndAlso Not db_exec("select id from mykws where kws = ?", a(0).Trim) Then
-                db_exec("insert into mykws (kws,url,class) values (?,?,?)", a(0).Trim, a(1).Trim, IIf(a(2).Trim = "", "默认分类", a(2).Trim))
+            If a(0).Trim <> "" And a(1).Trim <> "" AndAlso Not db_check("select id from mykws where kws = ?", a(0).Trim) Then
+                db_do("insert into mykws (kws,url,class) values (?,?,?)", a(0).Trim, a(1).Trim, IIf(a(2).Trim = "", "默认分类", a(2).Trim))
             End If
         Next
         LoadMykws()
@@ -279,7 +279,7 @@ Partial Public Class MainForm
     Private Sub Button89_Click() Handles Button89.Click
         If Not CheckLvSel(ListView14) Then Tip("请至少选中一条记录进行操作！") : Exit Sub
         For Each it As ListViewItem In ListView14.CheckedItems
-            db_exec("update mykws set class = ? where id = ?", IIf(ComboBox64.Text.Trim = "", "默认分类", ComboBox64.Text.Trim), it.Tag)
+            db_do("update mykws set class = ? where id = ?", IIf(ComboBox64.Text.Trim = "", "默认分类", ComboBox64.Text.Trim), it.Tag)
         Next
         Tip("更改分类成功！")
         GroupBox27.Visible = False
@@ -362,14 +362,14 @@ Partial Public Class MainForm
     Private Sub Button8_Click() Handles Button8.Click
         WycRun(ListView2, ComboBox5, Button8,
                Function(it)
-                   Using dr As OleDbDataReader = db_query("select title,content from content where id = ?", it.Tag)
+                   Using dr As OleDbDataReader = db_record("select title,content from content where id = ?", it.Tag)
                        dr.Read()
                        it.Text = dr(0) & ""
                        Return dr(1) & ""
                    End Using
                End Function,
                Sub(it, t, c)
-                   db_exec("update content set title=?,content=? where id=?", t, c, it.Tag)
+                   db_do("update content set title=?,content=? where id=?", t, c, it.Tag)
                    it.Text = t
                End Sub)
     End Sub
