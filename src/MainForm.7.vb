@@ -6,8 +6,8 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Loads rows from the chosen MySQL table into ListView11: each row's text is the title field
-    ''' (ComboBox50), its first subitem is the ID field (ComboBox49), and its Tag is the ComboBox53
-    ''' field, which is also the sort column. Under On Error Resume Next a failing statement is
+    ''' (ComboBox50), its first subitem is the content field (ComboBox49), and its Tag is the ID field
+    ''' (ComboBox53), which is also the sort column. Under On Error Resume Next a failing statement is
     ''' skipped rather than ending the handler, so execution carries on toward the lines that
     ''' restore Button71 and the status labels.
     ''' </summary>
@@ -24,12 +24,16 @@ Partial Public Class MainForm
             Exit Sub
         End If
         If ComboBox49.Text = "" Then
-            MsgBox("必须选择文章ID对应的字段！", MsgBoxStyle.Information, "提示")
+            MsgBox("必须选择文章内容对应的字段！", MsgBoxStyle.Information, "提示")
             ComboBox49.Focus()
             Exit Sub
         End If
-        ' The three chosen columns must differ from each other. ComboBox53 is checked here but is
-        ' not required to be filled like the other two.
+        If ComboBox53.Text = "" Then
+            MsgBox("必须选择文章ID对应的字段！", MsgBoxStyle.Information, "提示")
+            ComboBox53.Focus()
+            Exit Sub
+        End If
+        ' The three chosen columns must differ from each other.
         If (ComboBox50.Text = ComboBox49.Text) Or (ComboBox49.Text = ComboBox53.Text) Or (ComboBox50.Text = ComboBox53.Text) Then
             MsgBox("内容对应字段、标题对应字段、文章ID字段不能又相同！", MsgBoxStyle.Information, "提示")
             Exit Sub

@@ -736,6 +736,7 @@ Partial Class MainForm
         Me.Button64 = New Button
         Me.Label84 = New Label
         Me.ComboBox44 = New ComboBox
+        Me.Button94 = New Button
         Me.Label85 = New Label
         Me.TextBox55 = New TextBox
         Me.Label86 = New Label
@@ -768,6 +769,7 @@ Partial Class MainForm
         Me.Button69 = New Button
         Me.Label130 = New Label
         Me.ComboBox48 = New ComboBox
+        Me.Button98 = New Button
         Me.Panel12 = New Panel
         Me.TreeView4 = New TreeView
         Me.Label25 = New Label
@@ -2158,7 +2160,7 @@ Partial Class MainForm
         Me.ColumnHeader85.Width = 250
         Me.ColumnHeader86.Text = "文章内容"
         Me.ColumnHeader86.Width = 450
-        Me.Panel23.Controls.AddRange(New Control() {Me.ComboBox44, Me.Label84, Me.Button64})
+        Me.Panel23.Controls.AddRange(New Control() {Me.Button94, Me.ComboBox44, Me.Label84, Me.Button64})
         Me.Panel23.Location = New Point(10, 430)
         Me.Panel23.Size = New Size(740, 40)
         Me.Button64.Location = New Point(0, 8)
@@ -2170,6 +2172,9 @@ Partial Class MainForm
         Me.Label84.Text = "伪原创方案："
         Me.ComboBox44.Location = New Point(160, 10)
         Me.ComboBox44.Size = New Size(160, 20)
+        Me.Button94.Location = New Point(330, 8)
+        Me.Button94.Size = New Size(110, 25)
+        Me.Button94.Text = "开始批量伪原创"
         Me.Label85.AutoSize = True
         Me.Label85.Location = New Point(10, 14)
         Me.Label85.Size = New Size(70, 12)
@@ -2260,7 +2265,7 @@ Partial Class MainForm
         Me.ColumnHeader87.Width = 250
         Me.ColumnHeader88.Text = "文章内容"
         Me.ColumnHeader88.Width = 450
-        Me.Panel24.Controls.AddRange(New Control() {Me.ComboBox48, Me.Label130, Me.Button69})
+        Me.Panel24.Controls.AddRange(New Control() {Me.Button98, Me.ComboBox48, Me.Label130, Me.Button69})
         Me.Panel24.Location = New Point(10, 430)
         Me.Panel24.Size = New Size(740, 40)
         Me.Button69.Location = New Point(0, 8)
@@ -2272,6 +2277,9 @@ Partial Class MainForm
         Me.Label130.Text = "伪原创方案："
         Me.ComboBox48.Location = New Point(160, 10)
         Me.ComboBox48.Size = New Size(160, 20)
+        Me.Button98.Location = New Point(330, 8)
+        Me.Button98.Size = New Size(110, 25)
+        Me.Button98.Text = "开始批量伪原创"
         Me.Panel12.Controls.AddRange(New Control() {Me.TextBox6, Me.Label25, Me.TreeView4})
         Me.Panel12.Dock = DockStyle.Left
         Me.Panel12.Location = New Point(0, 0)

@@ -1,5 +1,7 @@
 Imports System.Data.OleDb
+Imports System.Data.SqlClient
 Imports System.IO
+Imports MySQLDriverCS
 
 ' 伪原创: schemes (wyc), replacement words (badkws), my keywords (mykws), the one-article try and the batch runs.
 Partial Public Class MainForm
@@ -388,22 +390,52 @@ Partial Public Class MainForm
         WycRun(ListView6, ComboBox22, Button44, Function(it) LoadFile(it.SubItems(1).Text), Sub(it, t, c) SaveToFile(c, it.SubItems(1).Text))
     End Sub
 
-    Private Sub Button41_Click() Handles Button41.Click
-        Dim q As String = "update [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] set [" & ComboBox8.Text.Trim.Replace("]", "]]") & "] = ?, [" &
-            ComboBox9.Text.Trim.Replace("]", "]]") & "] = ? where [" & ComboBox68.Text.Trim.Replace("]", "]]") & "] = ?"
-        WycRun(ListView3, ComboBox6, Button41, Function(it) it.SubItems(1).Text,
+    ' A batch over a database page's fetched rows (title, content, the ID field's value as Tag): save(values) updates
+    ' the title and content columns where the ID column equals the Tag, the values given as {title, content, Tag}.
+    Private Sub TableWycRun(lv As ListView, cb As ComboBox, btn As Button, save As Action(Of Object()))
+        WycRun(lv, cb, btn, Function(it) it.SubItems(1).Text,
                Sub(it, t, c)
-                   Dim cmd As New OleDbCommand(q, BaseFun.accessConn)
-                   cmd.Parameters.AddWithValue("?", t)
-                   cmd.Parameters.AddWithValue("?", c)
-                   cmd.Parameters.AddWithValue("?", it.Tag)
-                   cmd.ExecuteNonQuery()
+                   save({t, c, it.Tag})
                    it.Text = t
                    it.SubItems(1).Text = c
                End Sub)
     End Sub
 
-    Private Sub Button92_Click() Handles Button92.Click, Button94.Click, Button98.Click
+    Private Sub Button41_Click() Handles Button41.Click
+        Dim q As String = "update [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] set [" & ComboBox8.Text.Trim.Replace("]", "]]") & "] = ?, [" &
+            ComboBox9.Text.Trim.Replace("]", "]]") & "] = ? where [" & ComboBox68.Text.Trim.Replace("]", "]]") & "] = ?"
+        TableWycRun(ListView3, ComboBox6, Button41,
+                    Sub(v)
+                        Dim cmd As New OleDbCommand(q, BaseFun.accessConn)
+                        For Each x In v : cmd.Parameters.AddWithValue("?", x) : Next
+                        cmd.ExecuteNonQuery()
+                    End Sub)
+    End Sub
+
+    Private Sub Button94_Click() Handles Button94.Click
+        Dim q As String = "update [" & ComboBox47.Text.Trim.Replace("]", "]]") & "] set [" & ComboBox46.Text.Trim.Replace("]", "]]") & "] = @p0, [" &
+            ComboBox45.Text.Trim.Replace("]", "]]") & "] = @p1 where [" & ComboBox52.Text.Trim.Replace("]", "]]") & "] = @p2"
+        TableWycRun(ListView10, ComboBox44, Button94,
+                    Sub(v)
+                        Dim cmd As New SqlCommand(q, BaseFun.sqlserverConn)
+                        For i As Integer = 0 To 2 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
+                        cmd.ExecuteNonQuery()
+                    End Sub)
+    End Sub
+
+    Private Sub Button98_Click() Handles Button98.Click
+        Dim q As String = "update `" & ComboBox51.Text.Trim.Replace("`", "``") & "` set `" & ComboBox50.Text.Trim.Replace("`", "``") & "` = ?, `" &
+            ComboBox49.Text.Trim.Replace("`", "``") & "` = ? where `" & ComboBox53.Text.Trim.Replace("`", "``") & "` = ?"
+        TableWycRun(ListView11, ComboBox48, Button98,
+                    Sub(v)
+                        Dim cmd As New MySQLCommand With {.Connection = BaseFun.mysqlConn, .CommandText = q}
+                        For Each x In v : cmd.Parameters.Add(New MySQLParameter("", DbType.String, ParameterDirection.Input, x)) : Next
+                        cmd.ExecuteNonQuery()
+                        cmd.Dispose()
+                    End Sub)
+    End Sub
+
+    Private Sub Button92_Click() Handles Button92.Click
         Tip("免费版不支持此功能，请升级正式版！")
     End Sub
 

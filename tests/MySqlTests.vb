@@ -36,6 +36,28 @@ Public Class MySqlTests
         H.Eq(2, f.ListView11.CheckedItems.Count, "all checked")
     End Sub
 
+    Public Sub TestBatchWyc()
+        MakeTable()
+        Dim f = TableScheme(4)
+        f.TextBox55.Text = "127.0.0.1" : f.TextBox56.Text = "3306" : f.TextBox54.Text = "free" : f.TextBox53.Text = "free123" : f.TextBox52.Text = "freetest"
+        f.Button73.PerformClick()
+        f.ComboBox51.SelectedItem = "ft"
+        f.Button72.PerformClick()
+        f.ComboBox50.SelectedItem = "title" : f.ComboBox49.Text = "" : f.ComboBox53.Text = "" : f.TextBox73.Text = "0"
+        f.Button71.PerformClick() : H.Said("必须选择文章内容对应的字段！")
+        f.ComboBox49.Text = "body"
+        f.Button71.PerformClick() : H.Said("必须选择文章ID对应的字段！")
+        H.Check(f.Button71.Enabled AndAlso f.ListView11.Items.Count = 0, "window usable")
+        f.ComboBox53.Text = "id"
+        f.Button71.PerformClick()
+        H.Said("共获取 3 条数据！")
+        H.Eq(TableWycDone, TableWyc(f.ListView11, f.ComboBox48, f.Button98), "rows")
+        Dim c As New MySQLCommand With {.Connection = BaseFun.mysqlConn, .CommandText = "select group_concat(concat(id,title,body,dt,au) order by id) from ft"}
+        Dim r = c.ExecuteReader() : r.Read()
+        H.Eq(TableAfter, r(0), "table")
+        r.Close()
+    End Sub
+
     Public Sub TestPublishTargetAndArticles()
         MakeTable()
         Dim f = H.Main
@@ -80,6 +102,30 @@ Friend Module DbTest
         Next
         H.Eq(4, H.Msgs.Count, "one message a click")
     End Sub
+
+    ' A scheme 表方案 replacing 秋风, 春天, 一, 二 and 三 in titles and contents, shown in the combos of
+    ' 批量伪原创's source page (3 SQL Server, 4 MySQL).
+    Friend Function TableScheme(ByVal page As Integer) As Free.MainForm
+        If Not DbFun.db_check("select id from wyc where title = '表方案'") Then
+            DbFun.db_do("insert into wyc (title, rpcontent, rptitle) values ('表方案', 1, 1)")
+            DbFun.db_do("insert into badkws (kws, rpkws) values ('秋风', '秋雨'), ('春天', '春日'), ('一', '壹'), ('二', '贰'), ('三', '叁')")
+        End If
+        Dim f = H.Main
+        f.TabControl1.SelectedIndex = 0 : f.TabControl1.SelectedIndex = 1 : f.TabControl1.SelectedIndex = 3 ' 伪原创 reloads the scheme combos
+        H.NodeClick(f.TreeView3, page)
+        Return f
+    End Function
+
+    ' With the fetched rows of ft (ids 3, 2, 1): the run with nothing checked, then on ids 3 and 1; the rows after it.
+    Friend Function TableWyc(ByVal lv As ListView, ByVal cb As ComboBox, ByVal btn As Button) As String
+        For Each it As ListViewItem In lv.Items : it.Checked = False : Next
+        btn.PerformClick() : H.Said("请至少选择一条数据！")
+        lv.Items(0).Checked = True : lv.Items(2).Checked = True
+        cb.SelectedItem = "表方案" : btn.PerformClick() : H.Said("伪原创完成，共处理 2 条！")
+        Return Rows(lv)
+    End Function
+    Friend Const TableWycDone = "秋雨起 叁 3|夏日长 二 2|春日的故事 壹 1"
+    Friend Const TableAfter = "1春日的故事壹2020-01-01张三,2夏日长二2020-02-02李四,3秋雨起叁2020-03-03王五"
 
     ' Clicks the test button and returns TestDb's rows once it has loaded them.
     Friend Function Preview(ByVal btn As Button) As String

@@ -44,6 +44,19 @@ Public Class SqlServerTests
         End Using
     End Sub
 
+    Public Sub TestBatchWyc()
+        Using New StandIn()
+            Dim f = TableScheme(3)
+            f.TextBox49.Text = Server : f.TextBox48.Text = "sa" : f.TextBox50.Text = "Passw0rd" : f.TextBox51.Text = "freetest"
+            f.Button68.PerformClick() : f.Button67.PerformClick()
+            f.ComboBox46.SelectedItem = "title" : f.ComboBox45.SelectedItem = "body" : f.ComboBox52.SelectedItem = "id" : f.TextBox69.Text = "0"
+            f.Button66.PerformClick()
+            H.Eq(TableWycDone, TableWyc(f.ListView10, f.ComboBox44, f.Button94), "rows")
+            Dim c As New SqlClient.SqlCommand("select group_concat(id||title||body||dt||au, ',') from ft", BaseFun.sqlserverConn)
+            H.Eq(TableAfter, c.ExecuteScalar(), "table")
+        End Using
+    End Sub
+
     Public Sub TestPublishTargetAndArticles()
         Dim f = H.Main
         Using New StandIn()

@@ -41,12 +41,16 @@ Namespace MySQLDriverCS
         Private cmd As Db.MySqlCommand
         Public Property Connection As MySQLConnection
         Public Property CommandText As String
+        Public ReadOnly Property Parameters As New List(Of MySQLParameter)
 
         Private Function Make() As Db.MySqlCommand
             Dim sql = CommandText
             If Regex.IsMatch(sql, "^\s*set\s+names\b", RegexOptions.IgnoreCase) Then sql = "SET NAMES utf8mb4"
             Dispose()
             cmd = New Db.MySqlCommand(sql, If(Connection Is Nothing, Nothing, Connection.Conn))
+            For Each p In Parameters
+                cmd.Parameters.Add(New Db.MySqlParameter With {.ParameterName = p.Name, .DbType = p.Type, .Direction = p.Direction, .Value = p.Value})
+            Next
             Return cmd
         End Function
         Public Function ExecuteNonQuery() As Integer
@@ -57,6 +61,14 @@ Namespace MySQLDriverCS
         End Function
         Public Sub Dispose() Implements IDisposable.Dispose
             If cmd IsNot Nothing Then cmd.Dispose() : cmd = Nothing
+        End Sub
+    End Class
+
+    ' A value for the command's ? markers, bound in the order of Parameters.
+    Public Class MySQLParameter
+        Friend ReadOnly Name As String, Type As DbType, Direction As ParameterDirection, Value As Object
+        Public Sub New(ByVal parameterName As String, ByVal dbType As DbType, ByVal direction As ParameterDirection, ByVal value As Object)
+            Name = parameterName : Type = dbType : Me.Direction = direction : Me.Value = value
         End Sub
     End Class
 
