@@ -16,6 +16,7 @@ Public Class SqlServerTests
         End Sub
         Sub Dispose() Implements IDisposable.Dispose
             p.Kill() : p.WaitForExit() : File.Delete(db)
+            SqlClient.SqlConnection.ClearAllPools() ' the next stand-in is a new server
         End Sub
     End Class
 
