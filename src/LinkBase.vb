@@ -143,22 +143,25 @@ Namespace LinkBase
         Public Function NewConn() As OleDbConnection
             Dim f As String = Path.Combine(Application.StartupPath, "Free.mdb")
             Dim cs As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & f
-            SyncLock Lock
-                If Not File.Exists(f) Then
-                    File.WriteAllBytes(f, New Byte() {}) ' an empty file is an empty SQLite database
-                    Try
-                        Using c As New OleDbConnection(cs)
-                            c.Open()
-                            For Each s As String In File.ReadAllText(Path.Combine(Application.StartupPath, "schema.sql")).Split(";"c)
-                                If s.Trim() <> "" Then Call New OleDbCommand(s, c).ExecuteNonQuery()
-                            Next
-                        End Using
-                    Catch
-                        File.Delete(f)
-                        Throw
-                    End Try
-                End If
-            End SyncLock
+            ' The lock only while the file is missing: a collection thread paused in here must hold none.
+            If Not File.Exists(f) Then
+                SyncLock Lock
+                    If Not File.Exists(f) Then
+                        File.WriteAllBytes(f, New Byte() {}) ' an empty file is an empty SQLite database
+                        Try
+                            Using c As New OleDbConnection(cs)
+                                c.Open()
+                                For Each s As String In File.ReadAllText(Path.Combine(Application.StartupPath, "schema.sql")).Split(";"c)
+                                    If s.Trim() <> "" Then Call New OleDbCommand(s, c).ExecuteNonQuery()
+                                Next
+                            End Using
+                        Catch
+                            File.Delete(f)
+                            Throw
+                        End Try
+                    End If
+                End SyncLock
+            End If
             Return New OleDbConnection(cs)
         End Function
 

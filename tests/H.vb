@@ -75,6 +75,18 @@ Public Module H
         Loop
     End Sub
 
+    ''' <summary>Runs act on the window; if it has not returned after the given seconds (the window froze for
+    ''' good), the test run ends at once as failed.</summary>
+    Public Sub Within(ByVal seconds As Integer, ByVal act As Action)
+        Dim done As New Threading.ManualResetEvent(False)
+        Call New Threading.Thread(Sub()
+                                      If done.WaitOne(seconds * 1000) Then Return
+                                      Console.WriteLine("FAIL: the window froze") : Environment.Exit(1)
+                                  End Sub) With {.IsBackground = True}.Start()
+        act()
+        done.Set()
+    End Sub
+
     Public Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
         c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
         Application.DoEvents()

@@ -66,6 +66,23 @@ Public Class KwsTests
             H.Eq("进行中...", f.status1.Text, "resumed")
             H.Wait(Function() f.status1.Text = "已完成")
             H.Eq("绿茶怎么泡|绿茶能放多久", Titles("暂停类"), "all saved after resume")
+            ' A run over eight pages with two threads, paused at random moments, each pause with a tab switch that
+            ' loads lists: the window never waits for good, and the run still ends.
+            Free.My.MySettings.Default.SearchAsk = Site & "search?in=&q={kw}"
+            AddKw(f, "。", f.source3, "100", "暂停多")
+            f.NumericUpDown2.Value = 2
+            Dim rnd As New Random()
+            For i As Integer = 1 To 40
+                Only(f, "。问答") : f.Button6.PerformClick()
+                Threading.Thread.Sleep(rnd.Next(20))
+                f.Button6.PerformClick()
+                H.Within(20, Sub()
+                                 f.TabControl1.SelectedIndex = 1 : f.TabControl1.SelectedIndex = 2
+                             End Sub)
+            Next
+            Only(f, "。问答") : f.Button6.PerformClick()
+            H.Wait(Function() f.status1.Text = "已完成")
+            H.Eq("咖啡手记|咖啡小店|茶叶上市|春季新闻|茶叶简讯|茶叶出口|茶叶评测", Titles("暂停多"), "each page stored once")
         Finally
             web.Kill() : web.WaitForExit()
         End Try

@@ -116,6 +116,24 @@ Public Class RuleTests
             Pause(1500)
             H.Eq(n, Count("规则测试停止"), "nothing collected after the stop")
             H.Check(n < 6, "stopped in the middle")
+            ' Runs of a rule with no wait, paused at random moments, each pause with a tab switch and a list load:
+            ' the window never waits for good, and stop still ends the run.
+            AddRule(f, "规则测试多停", "list_1.htm", "单页", 0, 0, "href=""", """", "", "", "<i>", "</i>", "", "", "<div>", "</div>")
+            Dim rnd As New Random()
+            For i As Integer = 1 To 40
+                H.NodeClick(f.TreeView1, 1)
+                For Each it As ListViewItem In f.ListView4.Items : it.Checked = it.Text = "规则测试多停" : Next
+                f.Button100.PerformClick()
+                Threading.Thread.Sleep(rnd.Next(20))
+                f.Button100.PerformClick()
+                H.Within(20, Sub()
+                                 f.TabControl1.SelectedIndex = 1 : f.TabControl1.SelectedIndex = 2
+                                 H.NodeClick(f.TreeView1, 2) : f.ComboBox17.Text = "规则测试多停" : f.Button14.PerformClick()
+                             End Sub)
+            Next
+            H.NodeClick(f.TreeView1, 1)
+            If f.Button20.Enabled Then f.Button20.PerformClick() : H.Said("采集完毕！")
+            H.Eq("已完成|0", f.status1.Text & "|" & H.Q("select count(*) - count(distinct title) from content"), "stopped, each page stored once")
         Finally
             H.Main.NumericUpDown3.Value = 1
             web.Kill() : web.WaitForExit()

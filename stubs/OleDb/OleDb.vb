@@ -1,5 +1,6 @@
 ' Stand-in for Jet/OLE DB (System.Data.OleDb) on non-Windows: the .mdb named by "Data Source=" is a SQLite file, used through Mono.Data.Sqlite.
 ' A file holding a table MSysPassword(pwd) opens only with that "Jet OLEDB:Database Password"; other files open with or without one.
+' Every SQLite call runs on the stand-in's own thread (SqliteThread), which the program never suspends.
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
@@ -7,6 +8,60 @@ Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
+
+    ' Mono.Data.Sqlite holds a process-wide lock inside its calls: a caller thread suspended there (the collectors'
+    ' pause is Thread.Suspend) would keep it from the window for good. So the calls run here, one at a time, on one
+    ' thread; a caller pushes its call on a lock-free list and waits on an event of its own, holding no lock.
+    Friend NotInheritable Class SqliteThread
+        Private Class Job
+            Public Work As Action, Err As Exception, NextJob As Job, Done As New Threading.ManualResetEvent(False)
+        End Class
+        Private Shared Head As Job
+        Private Shared ReadOnly Wake As New Threading.AutoResetEvent(False)
+        Private Shared ReadOnly Worker As Threading.Thread = Start()
+
+        Private Shared Function Start() As Threading.Thread
+            Start = New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+            Start.Start()
+        End Function
+
+        Private Shared Sub Serve()
+            Do
+                Dim j As Job = Threading.Interlocked.Exchange(Head, Nothing)
+                If j Is Nothing Then Wake.WaitOne()
+                While j IsNot Nothing
+                    Try
+                        j.Work()
+                    Catch ex As Exception
+                        j.Err = ex
+                    End Try
+                    Dim n As Job = j.NextJob
+                    j.Done.Set()
+                    j = n
+                End While
+            Loop
+        End Sub
+
+        Public Shared Function Run(Of T)(ByVal f As Func(Of T)) As T
+            If Threading.Thread.CurrentThread Is Worker Then Return f()
+            Dim result As T, j As New Job With {.Work = Sub() result = f()}
+            Do
+                j.NextJob = Head
+            Loop Until Threading.Interlocked.CompareExchange(Head, j, j.NextJob) Is j.NextJob
+            Wake.Set()
+            j.Done.WaitOne()
+            j.Done.Close()
+            If j.Err IsNot Nothing Then Throw j.Err
+            Return result
+        End Function
+
+        Public Shared Sub Run(ByVal a As Action)
+            Run(Function()
+                    a()
+                    Return True
+                End Function)
+        End Sub
+    End Class
 
     Public Class OleDbConnection
         Implements IDisposable
@@ -39,22 +94,25 @@ Namespace Global.System.Data.OleDb
             Dim f As String = Key("Data Source")
             If Path.DirectorySeparatorChar = "/"c Then f = f.Replace("\", "/")
             If f = "" OrElse Not File.Exists(f) Then Throw New FileNotFoundException("Could not find file '" & f & "'.")
-            Db = New SqliteConnection("Data Source=" & f & ";Journal Mode=Default") ' keep the file's own journal mode (WAL for Free.mdb)
-            Db.Open()
-            Try
-                Names("PRAGMA busy_timeout=30000") ' waits for the other threads' writes
-                If Names("select name from sqlite_master where type='table' and name='MSysPassword'").Count > 0 AndAlso
-                   Not Names("select pwd from MSysPassword").Contains(Key("Jet OLEDB:Database Password")) Then
-                    Throw New InvalidOperationException("Not a valid password.")
-                End If
-            Catch
-                Close()
-                Throw
-            End Try
+            SqliteThread.Run(
+                Sub()
+                    Db = New SqliteConnection("Data Source=" & f & ";Journal Mode=Default") ' keep the file's own journal mode (WAL for Free.mdb)
+                    Db.Open()
+                    Try
+                        Names("PRAGMA busy_timeout=30000") ' waits for other processes' writes
+                        If Names("select name from sqlite_master where type='table' and name='MSysPassword'").Count > 0 AndAlso
+                           Not Names("select pwd from MSysPassword").Contains(Key("Jet OLEDB:Database Password")) Then
+                            Throw New InvalidOperationException("Not a valid password.")
+                        End If
+                    Catch
+                        Close()
+                        Throw
+                    End Try
+                End Sub)
         End Sub
 
         Public Sub Close()
-            If Db IsNot Nothing Then Db.Dispose()
+            SqliteThread.Run(Sub() If Db IsNot Nothing Then Db.Dispose())
             Db = Nothing
         End Sub
 
@@ -80,6 +138,10 @@ Namespace Global.System.Data.OleDb
 
         ' "tables": TABLE_NAME in column 2; "columns" with {catalog, schema, table}: COLUMN_NAME in column 3.
         Public Function GetSchema(ByVal collection As String, Optional ByVal restrictions As String() = Nothing) As DataTable
+            Return SqliteThread.Run(Function() Schema(collection, restrictions))
+        End Function
+
+        Private Function Schema(ByVal collection As String, ByVal restrictions As String()) As DataTable
             Dim isCols As Boolean = String.Equals(collection, "columns", StringComparison.OrdinalIgnoreCase)
             If Not isCols AndAlso Not String.Equals(collection, "tables", StringComparison.OrdinalIgnoreCase) Then
                 Throw New ArgumentException("The requested collection (" & collection & ") is not defined.")
@@ -165,20 +227,29 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Using c As SqliteCommand = Prepare()
-                Return c.ExecuteNonQuery()
-            End Using
+            Return SqliteThread.Run(
+                Function()
+                    Using c As SqliteCommand = Prepare()
+                        Return c.ExecuteNonQuery()
+                    End Using
+                End Function)
         End Function
 
         Public Function ExecuteScalar() As Object
-            Using c As SqliteCommand = Prepare()
-                Return OleDbDataReader.Fit(c.ExecuteScalar())
-            End Using
+            Return SqliteThread.Run(
+                Function()
+                    Using c As SqliteCommand = Prepare()
+                        Return OleDbDataReader.Fit(c.ExecuteScalar())
+                    End Using
+                End Function)
         End Function
 
         Public Function ExecuteReader(Optional ByVal behavior As CommandBehavior = CommandBehavior.Default) As OleDbDataReader
-            Dim c As SqliteCommand = Prepare()
-            Return New OleDbDataReader(c, c.ExecuteReader(), If((behavior And CommandBehavior.CloseConnection) <> 0, Connection, Nothing))
+            Return SqliteThread.Run(
+                Function()
+                    Dim c As SqliteCommand = Prepare()
+                    Return New OleDbDataReader(c, c.ExecuteReader(), If((behavior And CommandBehavior.CloseConnection) <> 0, Connection, Nothing))
+                End Function)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -204,40 +275,43 @@ Namespace Global.System.Data.OleDb
 
         Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object
             Get
-                Return Fit(r.GetValue(ordinal))
+                Return SqliteThread.Run(Function() Fit(r.GetValue(ordinal)))
             End Get
         End Property
 
         Default Public ReadOnly Property Item(ByVal name As String) As Object
             Get
-                Return Fit(r.GetValue(r.GetOrdinal(name)))
+                Return SqliteThread.Run(Function() Fit(r.GetValue(r.GetOrdinal(name))))
             End Get
         End Property
 
         Public Function Read() As Boolean
-            Return r.Read()
+            Return SqliteThread.Run(Function() r.Read())
         End Function
 
         Public ReadOnly Property HasRows As Boolean
             Get
-                Return r.HasRows
+                Return SqliteThread.Run(Function() r.HasRows)
             End Get
         End Property
 
         Public ReadOnly Property FieldCount As Integer
             Get
-                Return r.FieldCount
+                Return SqliteThread.Run(Function() r.FieldCount)
             End Get
         End Property
 
         Public Function IsDBNull(ByVal ordinal As Integer) As Boolean
-            Return r.IsDBNull(ordinal)
+            Return SqliteThread.Run(Function() r.IsDBNull(ordinal))
         End Function
 
         Public Sub Close()
-            r.Close()
-            c.Dispose()
-            If owner IsNot Nothing Then owner.Close()
+            SqliteThread.Run(
+                Sub()
+                    r.Close()
+                    c.Dispose()
+                    If owner IsNot Nothing Then owner.Close()
+                End Sub)
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
