@@ -23,37 +23,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub Button46_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button46.Click
         On Error Resume Next
-        ' The title and content mappings are read from the combo text, so typed values pass these
-        ' checks as well as picked ones.
-        If Me.ComboBox11.Text = "" Then
-            MsgBox("请先选择数据表，然后再设置数据字段！", MsgBoxStyle.Information, "提示")
-            Me.ComboBox11.Focus()
-
-            Exit Sub
-        End If
-
-        If Me.ComboBox14.Text = "" Then
-            MsgBox("必须设置标题对应的字段！", MsgBoxStyle.Information, "提示")
-            Me.ComboBox14.Focus()
-
-            Exit Sub
-        End If
-
-
-        If Me.ComboBox13.Text = "" Then
-            MsgBox("必须选择内容对应的字段！", MsgBoxStyle.Information, "提示")
-            Me.ComboBox13.Focus()
-
-            Exit Sub
-        End If
-
-        ' Mapping title and content to one column would give the preview the same text for both,
-        ' so equal choices are refused.
-        If Me.ComboBox13.Text = Me.ComboBox14.Text Then
-            MsgBox("内容对应字段和标题对应字段不能相同！", MsgBoxStyle.Information, "提示")
-
-            Exit Sub
-        End If
+        If Not AccessMappingOk() Then Exit Sub
 
         ' accessConn is the shared OLE DB connection field; without it the preview has nothing to
         ' read from.
@@ -72,6 +42,43 @@ Partial Public Class MainForm
 
 
     End Sub
+
+    ' 发布至Access's field mapping, as Button46 (测试) and Button50 (发布数据) need it: False after a message.
+    Private Function AccessMappingOk() As Boolean
+        ' The title and content mappings are read from the combo text, so typed values pass these
+        ' checks as well as picked ones.
+        If Me.ComboBox11.Text = "" Then
+            MsgBox("请先选择数据表，然后再设置数据字段！", MsgBoxStyle.Information, "提示")
+            Me.ComboBox11.Focus()
+
+            Exit Function
+        End If
+
+        If Me.ComboBox14.Text = "" Then
+            MsgBox("必须设置标题对应的字段！", MsgBoxStyle.Information, "提示")
+            Me.ComboBox14.Focus()
+
+            Exit Function
+        End If
+
+
+        If Me.ComboBox13.Text = "" Then
+            MsgBox("必须选择内容对应的字段！", MsgBoxStyle.Information, "提示")
+            Me.ComboBox13.Focus()
+
+            Exit Function
+        End If
+
+        ' Mapping title and content to one column would give the preview the same text for both,
+        ' so equal choices are refused.
+        If Me.ComboBox13.Text = Me.ComboBox14.Text Then
+            MsgBox("内容对应字段和标题对应字段不能相同！", MsgBoxStyle.Information, "提示")
+
+            Exit Function
+        End If
+        Return True
+    End Function
+
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
         On Error Resume Next
         ' An empty table list means the open step never succeeded, so focus moves to Button57 for

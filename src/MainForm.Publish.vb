@@ -8,6 +8,7 @@ Partial Public Class MainForm
             MsgBox("请先选择需要发布的文章！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
+        If Not AccessMappingOk() Then Exit Sub
         If BaseFun.accessConn Is Nothing OrElse BaseFun.accessConn.State <> ConnectionState.Open Then
             MsgBox("请先打开数据库获取数据表!", MsgBoxStyle.Information, "提示")
             Exit Sub

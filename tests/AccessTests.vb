@@ -129,11 +129,12 @@ Public Class AccessTests
         f.ComboBox16.Text = "时间" : f.TextBox74.Text = "3" : f.ComboBox72.SelectedIndex = 0
         H.Eq("5 甲文 甲文正文  甲文源 甲文者|4 丙文 丙文正文  丙文源 丙文者|3 新闻3 正文3 2024-01-03 来源3 作者3", Preview(), "preview after publishing")
         H.Check(f.Enabled, "main window enabled after 退出")
+        Dim refused As String = "请先选择数据表，然后再设置数据字段！|必须设置标题对应的字段！|必须选择内容对应的字段！|内容对应字段和标题对应字段不能相同！|请先打开数据库获取数据表!"
+        H.Eq(refused, Refusals(f.Button50, {f.ComboBox11, f.ComboBox14, f.ComboBox13}, {"news", "标题", "内容"}), "Button50 checks, nothing published")
         Free.LinkBase.BaseFun.accessConn.Close()
         f.Button50.PerformClick()
         H.Said("请先打开数据库获取数据表!")
-        H.Eq("请先选择数据表，然后再设置数据字段！|必须设置标题对应的字段！|必须选择内容对应的字段！|内容对应字段和标题对应字段不能相同！|请先打开数据库获取数据表!",
-             Refusals(f.Button46, {f.ComboBox11, f.ComboBox14, f.ComboBox13}, {"news", "标题", "内容"}), "Button46 checks")
+        H.Eq(refused, Refusals(f.Button46, {f.ComboBox11, f.ComboBox14, f.ComboBox13}, {"news", "标题", "内容"}), "Button46 checks")
     End Sub
 
 End Class
