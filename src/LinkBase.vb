@@ -12,6 +12,10 @@ Namespace LinkBase
         Public accessConn As OleDbConnection
         Public sqlserverConn As SqlConnection
         Public mysqlConn As MySQLDriverCS.MySQLConnection
+        ' 发布's own connections, so opening a target database leaves 批量伪原创's source where it was.
+        Public publishAccessConn As OleDbConnection
+        Public publishSqlserverConn As SqlConnection
+        Public publishMysqlConn As MySQLDriverCS.MySQLConnection
 
         ''' <summary>The text between the first beginStr and the next endStr after it; "" when either is missing.</summary>
         Public Function GetMemo(ByVal text As String, ByVal beginStr As String, ByVal endStr As String) As String

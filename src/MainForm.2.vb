@@ -59,7 +59,7 @@ Partial Public Class MainForm
                 Me.txtclass.Items.Clear()
                 ' Each distinct cls value becomes one class choice; a NULL and an empty string
                 ' both show as the default class name, so both together add that name twice.
-                While dr.Read()
+                While dr IsNot Nothing AndAlso dr.Read()
 
                     If IsDBNull(dr(0)) Then
                         Me.txtclass.Items.Add("默认分类")
@@ -81,9 +81,11 @@ Partial Public Class MainForm
 
                 '列出所有采集的关键词
                 sqlstr = "select * from ctkws order by id desc"
+                ' Emptied first, so a failed query leaves no closed reader for the loop below.
+                dr = Nothing
                 dr = DbFun.db_record(sqlstr)
                 Me.ListView22.Items.Clear()
-                While dr.Read()
+                While dr IsNot Nothing AndAlso dr.Read()
                     ' Subitems are added in the order kw, source, maxnum, dts, class, which must
                     ' match the ListView22 column order.
                     Me.ListView22.Items.Add(dr("kw"))
@@ -111,7 +113,7 @@ Partial Public Class MainForm
                 Dim dr As OleDbDataReader
                 dr = DbFun.db_record(sqlstr)
                 Me.ListView4.Items.Clear()
-                While dr.Read()
+                While dr IsNot Nothing AndAlso dr.Read()
                     ' Only the rule title and its save class are shown; the first column goes into
                     ' Tag as in the keyword list.
                     Me.ListView4.Items.Add(dr("title"))
@@ -141,7 +143,7 @@ Partial Public Class MainForm
                 ' ComboBox1 gets the same classes as ComboBox17 but without the all-classes entry,
                 ' so its indexes are one lower.
                 Me.ComboBox1.Items.Clear()
-                While dr.Read()
+                While dr IsNot Nothing AndAlso dr.Read()
                     If IsDBNull(dr(0)) Then
                         Me.ComboBox17.Items.Add("默认分类")
                         Me.ComboBox1.Items.Add("默认分类")
@@ -158,6 +160,7 @@ Partial Public Class MainForm
 
                     Application.DoEvents()
                 End While
+                dr.Close()
                 Me.ComboBox17.SelectedIndex = 0
 
 

@@ -9,8 +9,9 @@ Partial Public Class MainForm
     ''' ListView4 to match the database.
     ''' </summary>
     Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
-        ' Any statement that raises an error is skipped and execution continues with the next one,
-        ' so a failed database call does not stop the handler.
+        ' Any statement that raises an error is skipped and execution continues with the next one.
+        ' An error met by the time the rule is written (a failed insert or update, or an id that
+        ' is not a number) is reported, and the list is left as it was.
         On Error Resume Next
 
         If TextBox8.Text = "" Then
@@ -117,6 +118,10 @@ Partial Public Class MainForm
             cmd.Parameters.AddWithValue("?", Me.TextBox33.Text.Trim)
             cmd.Parameters.AddWithValue("?", Me.TextBox32.Text.Trim)
             cmd.ExecuteNonQuery()
+            If Err.Number <> 0 Then
+                MsgBox("保存规则失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
             ' Clears the bound values so the follow-up query runs with no stray parameters.
             cmd.Parameters.Clear()
             ' The new row's id is taken as the largest id in the table. It is stored in the
@@ -135,7 +140,7 @@ Partial Public Class MainForm
             MsgBox("添加规则成功", MsgBoxStyle.Information, "提示")
         Else
             ' If txtruleid is not a number, the conversion fails and, under On Error Resume Next,
-            ' ruleid keeps its default of 0.
+            ' ruleid keeps its default of 0; the error is reported after the update.
             Dim ruleid As Integer = CType(Me.txtruleid.Text, Integer)
 
             ' Same positional binding as the insert: timespan and timemustin are literals and the
@@ -173,6 +178,10 @@ Partial Public Class MainForm
             cmd.Parameters.AddWithValue("?", Me.TextBox33.Text.Trim.Replace("""", "{-1-}"))
             cmd.Parameters.AddWithValue("?", Me.TextBox32.Text.Trim.Replace("""", "{-1-}"))
             cmd.ExecuteNonQuery()
+            If Err.Number <> 0 Then
+                MsgBox("保存规则失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+                Exit Sub
+            End If
             cmd.Parameters.Clear()
             ' After an update the whole list is reloaded, newest id first, so an edited title or
             ' category shows at once.
@@ -180,7 +189,7 @@ Partial Public Class MainForm
             cmd.CommandText = sql
             rsse = cmd.ExecuteReader
             Me.ListView4.Items.Clear()
-            While rsse.Read
+            While rsse IsNot Nothing AndAlso rsse.Read
                 Me.ListView4.Items.Add(rsse.Item("title"))
                 Me.ListView4.Items(Me.ListView4.Items.Count - 1).SubItems.Add(rsse.Item("saveclass"))
                 ' Column 0 is taken as the id; the Tag must hold it for ListView4_DoubleClick to
@@ -258,11 +267,11 @@ Partial Public Class MainForm
         cmd.CommandText = litestr
         rsse = cmd.ExecuteReader
         rsse.Read()
-        rulestr = rsse.Item("urllist")
-        Me.TextBox8.Text = rsse.Item("title")
-        Me.ComboBox70.Text = rsse.Item("charset1")
-        Me.ComboBox18.Text = rsse.Item("charset2")
-        Me.ComboBox21.Text = rsse.Item("saveclass")
+        rulestr = filterrule(rsse.Item("urllist"))
+        Me.TextBox8.Text = filterrule(rsse.Item("title"))
+        Me.ComboBox70.Text = filterrule(rsse.Item("charset1"))
+        Me.ComboBox18.Text = filterrule(rsse.Item("charset2"))
+        Me.ComboBox21.Text = filterrule(rsse.Item("saveclass"))
         Me.NumericUpDown1.Value = rsse.Item("timespan")
         Dim urls As Object
 
@@ -287,7 +296,7 @@ Partial Public Class MainForm
         Next
         Me.Button29.Text = "保存修改"
         Me.Label53.Visible = True
-        Me.GroupBox13.Text = "修改采集规则：" & rsse.Item("title")
+        Me.GroupBox13.Text = "修改采集规则：" & filterrule(rsse.Item("title"))
         ' The remaining fields are read by ordinal, which matches the insert column list when id
         ' is column 0: 7 is cturlbeginhtm, 9 and 10 the link-area markers, 11 to 14 title, 15 to
         ' 18 content, 19 to 21 time, 22 to 25 source, and 26 to 29 author.

@@ -287,8 +287,8 @@ Partial Public Class MainForm
             Dim dr As OleDb.OleDbDataReader
 
             '检测其它记录
-            tmpsql = "select id from ctkws where kw='" & Trim(txtkw.Text).Replace("'", "''") & "' and kw <>'" & Trim(oldkw.Text).Replace("'", "''")
-            tmpsql = tmpsql & "' and source = '" & tmpsource & "'"
+            tmpsql = "select id from ctkws where kw='" & Trim(txtkw.Text).Replace("'", "''") & "' and id <> " & CLng(txtkwsid.Text)
+            tmpsql = tmpsql & " and source = '" & tmpsource & "'"
             If db_check(tmpsql) Then
                 MsgBox("相同设置的关键词已经存在！", 64 + 0 + 0, "提示")
             Else
@@ -305,7 +305,7 @@ Partial Public Class MainForm
                 tmpsql = "select * from ctkws order by id desc"
                 dr = db_record(tmpsql)
 
-                Do While dr.Read
+                Do While dr IsNot Nothing AndAlso dr.Read
                     ListView22.Items.Add(dr("kw"))
                     ListView22.Items(ListView22.Items.Count - 1).SubItems.Add(dr("source"))
                     ListView22.Items(ListView22.Items.Count - 1).SubItems.Add(dr("maxnum"))

@@ -38,7 +38,7 @@ Partial Public Class MainForm
                     ' "所有分类" always sits at index 0 and is selected at the end, so the filter
                     ' starts with no category restriction.
                     ComboBox4.Items.Add("所有分类")
-                    Do While rs.Read()
+                    Do While rs IsNot Nothing AndAlso rs.Read()
                         ' Null and empty categories both appear as "默认分类". If the table holds
                         ' both, that entry is listed twice, because distinct treats null and empty
                         ' as different values.
@@ -180,9 +180,10 @@ Partial Public Class MainForm
         Else
             ConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox5.Text.Trim & ";Jet OLEDB:Database Password=" + TextBox36.Text 'Access有密码时候的写法(连接字符串)
         End If
-        ' The connection is kept in BaseFun.accessConn, which Button11, Button39 and the
-        ' publishing handlers also use. Opening here replaces any Access connection already held
-        ' there, and the new one stays open.
+        ' The connection is kept in BaseFun.accessConn, which Button11, Button39 and Button41 also
+        ' use (发布至Access keeps its own). Opening here closes and replaces any Access connection
+        ' already held there, and the new one stays open.
+        If Not BaseFun.accessConn Is Nothing Then BaseFun.accessConn.Close()
         BaseFun.accessConn = New OleDbConnection(ConnStr)
         BaseFun.accessConn.Open()
         If Err.Description <> "" Then
@@ -316,7 +317,7 @@ Partial Public Class MainForm
                 ' bracket still parses. For example, table a]b becomes [a]]b].
                 SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
             Else
-                SQLstr = "select top " + TextBox72.Text.Trim + " * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
+                SQLstr = "select top " & CLng(TextBox72.Text.Trim) & " * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
             End If
         Else
             SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
@@ -324,7 +325,7 @@ Partial Public Class MainForm
         Cmd.CommandText = SQLstr
         rs = Cmd.ExecuteReader()
         ListView3.Items.Clear()
-        Do While rs.Read()
+        Do While rs IsNot Nothing AndAlso rs.Read()
             ' Each row becomes one ListView3 item: the title as its text, the content as a
             ' subitem, and the ID in Tag. Null values become empty strings.
             ListView3.Items.Add(IIf(IsDBNull(rs.Item(ComboBox8.Text.Trim)), "", rs.Item(ComboBox8.Text.Trim)))
@@ -337,6 +338,7 @@ Partial Public Class MainForm
                 My.Application.DoEvents()
             End If
         Loop
+        rs.Close()
         status2.Text = "已获取 " + CType(ListView10.Items.Count, String) + " 条数据！"
         status2.Text = ""
         ' Resetting the status to "就绪" re-enables tab switching in the tree handlers.
@@ -383,9 +385,10 @@ Partial Public Class MainForm
         ' from the trimmed box texts.
         ConnStr = "Server=" & TextBox40.Text.Trim & ";User ID=" & TextBox39.Text.Trim & ";Password=" & TextBox41.Text.Trim & ";Database=" & TextBox42.Text.Trim 'sqlServer2008的连接语句
         ' Like the Access connection, this one is kept in BaseFun and stays open after the handler
-        ' returns.
-        BaseFun.sqlserverConn = New SqlConnection(ConnStr)
-        BaseFun.sqlserverConn.Open()
+        ' returns; the one it replaces is closed first.
+        If Not BaseFun.publishSqlserverConn Is Nothing Then BaseFun.publishSqlserverConn.Close()
+        BaseFun.publishSqlserverConn = New SqlConnection(ConnStr)
+        BaseFun.publishSqlserverConn.Open()
         If Err.Description <> "" Then
             MsgBox("打开数据库失败，原因：" + vbCrLf + Err.Description)
             Button57.Text = " 打开数据库   获取数据表"
@@ -396,13 +399,13 @@ Partial Public Class MainForm
             Button57.Text = " 打开数据库   获取数据表"
             Button57.Enabled = True
             ' Table names are read from column 2. Unlike the Access path, no name screening is
-            ' done, so every returned row is listed.
-            Dim Data As DataTable = BaseFun.sqlserverConn.GetSchema("tables")
-            Data.DefaultView.RowFilter = "table_type='table'"
+            ' done: the rows the filter keeps (tables, not views) are all listed.
+            Dim Data As DataTable = BaseFun.publishSqlserverConn.GetSchema("tables")
+            Data.DefaultView.RowFilter = "table_type='BASE TABLE'"
             Dim dataR As DataRow
             ComboBox27.Items.Clear()
 
-            For Each dataR In Data.Rows
+            For Each dataR In Data.DefaultView.ToTable().Rows
                 ComboBox27.Items.Add(dataR(2).ToString)
             Next
             If ComboBox27.Items.Count > 0 Then
@@ -448,15 +451,16 @@ Partial Public Class MainForm
             Exit Sub
         End If
         Dim ConnStr As String
-        If TextBox7.Text = "" Then 'accessConn
+        If TextBox7.Text = "" Then 'publishAccessConn
             ConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox38.Text.Trim & ";Persist Security Info=False" 'Access没有密码时候的写法(连接字符串)
         Else
             ConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TextBox38.Text.Trim & ";Jet OLEDB:Database Password=" + TextBox7.Text 'Access有密码时候的写法(连接字符串)
         End If
-        ' It writes the same BaseFun.accessConn as Button10. Opening a publishing database
-        ' therefore replaces the connection used for management, and the reverse.
-        BaseFun.accessConn = New OleDbConnection(ConnStr)
-        BaseFun.accessConn.Open()
+        ' It writes BaseFun.publishAccessConn, not Button10's accessConn, so the database opened
+        ' for 批量伪原创 stays in use there. The connection it replaces is closed first.
+        If Not BaseFun.publishAccessConn Is Nothing Then BaseFun.publishAccessConn.Close()
+        BaseFun.publishAccessConn = New OleDbConnection(ConnStr)
+        BaseFun.publishAccessConn.Open()
         If Err.Description <> "" Then
             MsgBox("打开数据库失败，原因：" + vbCrLf + Err.Description)
             ' On failure the handler stops before reading any schema, so ComboBox11 keeps its
@@ -464,7 +468,7 @@ Partial Public Class MainForm
             Err.Description = ""
             Exit Sub
         End If
-        Dim Data As DataTable = BaseFun.accessConn.GetSchema("tables")
+        Dim Data As DataTable = BaseFun.publishAccessConn.GetSchema("tables")
         Data.DefaultView.RowFilter = "table_type='table'"
         Dim dataR As DataRow
         ComboBox11.Items.Clear()
@@ -489,7 +493,7 @@ Partial Public Class MainForm
             Button38.Focus()
             Exit Sub
         End If
-        If BaseFun.accessConn Is Nothing Then
+        If BaseFun.publishAccessConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" + vbCrLf + Err.Description)
             Exit Sub
         End If
@@ -499,10 +503,14 @@ Partial Public Class MainForm
             Err.Description = ""
             Exit Sub
         End If
-        cmd.Connection = BaseFun.accessConn
+        cmd.Connection = BaseFun.publishAccessConn
         ' This is the same column query as Button11, aimed at the publishing table chosen in
         ' ComboBox11.
-        Dim data As DataTable = BaseFun.accessConn.GetSchema("columns", New String() {Nothing, Nothing, ComboBox11.Text})
+        Dim data As DataTable = BaseFun.publishAccessConn.GetSchema("columns", New String() {Nothing, Nothing, ComboBox11.Text})
+        If data Is Nothing Then
+            MsgBox("获取字段失败，原因：" + vbCrLf + Err.Description, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "提示")
+            Exit Sub
+        End If
         Dim dataR As DataRow
         ' All six mapping combos are cleared and refilled with an identical column list.
         ComboBox12.Items.Clear()

@@ -14,10 +14,11 @@ Partial Public Class MainForm
     ''' Connects to SQL Server and MySQL databases, fills combo boxes with their table and column
     ''' names, checks the title and content column mappings, and hands an open connection to the
     ''' TestDb preview dialog. Each panel runs in three steps: an open button stores its connection
-    ''' in a shared field (sqlserverConn or mysqlConn) and lists the tables, a column button reads
-    ''' that field to list the chosen table's columns, and a test button checks the mappings and
-    ''' passes the connection to TestDb. Two panels share each field, so opening a database in one
-    ''' replaces the connection the other uses. Every handler runs under On Error Resume Next, so
+    ''' in a BaseFun field (sqlserverConn or mysqlConn for 批量伪原创, publishSqlserverConn or
+    ''' publishMysqlConn for 发布) and lists the tables, a column button reads that field to list the
+    ''' chosen table's columns, and a test button checks the mappings and passes the connection to
+    ''' TestDb. Each panel has its own field, so opening a database in one leaves the other's
+    ''' connection alone. Every handler runs under On Error Resume Next, so
     ''' failures never throw. After each open call, only a non-empty Err.Description marks failure.
     ''' Resize handlers keep each tab's group box, list view and buttons in step with the window.
     ''' </summary>
@@ -25,9 +26,9 @@ Partial Public Class MainForm
         On Error Resume Next
         If Not AccessMappingOk() Then Exit Sub
 
-        ' accessConn is the shared OLE DB connection field; without it the preview has nothing to
-        ' read from.
-        If accessConn Is Nothing Then
+        ' publishAccessConn is 发布至Access's OLE DB connection field; without it the preview has
+        ' nothing to read from.
+        If publishAccessConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" & vbCrLf & Err.Description)
             Exit Sub
         End If
@@ -37,7 +38,7 @@ Partial Public Class MainForm
         ' DB connection goes in through testoleconn, and ShowDialog blocks this form until the
         ' preview closes.
         TestDb.Label2.Text = "一千条数据需要10秒钟左右加载完毕！"
-        TestDb.testoleconn = accessConn
+        TestDb.testoleconn = publishAccessConn
         TestDb.ShowDialog()
 
 
@@ -89,7 +90,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If sqlserverConn Is Nothing Then
+        If publishSqlserverConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -97,7 +98,11 @@ Partial Public Class MainForm
         Dim dt As DataTable
         ' The GetSchema restrictions array is catalog, owner, table. Only the third is set, so
         ' columns of every table with this name come back, whatever its owner.
-        dt = sqlserverConn.GetSchema("columns", New String() {Nothing, Nothing, Me.ComboBox27.Text})
+        dt = publishSqlserverConn.GetSchema("columns", New String() {Nothing, Nothing, Me.ComboBox27.Text})
+        If dt Is Nothing Then
+            MsgBox("获取字段失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
         Dim dr As DataRow
 
         Me.ComboBox28.Items.Clear()
@@ -144,7 +149,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
         On Error Resume Next
-        If sqlserverConn Is Nothing Then
+        If publishSqlserverConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -179,7 +184,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If sqlserverConn Is Nothing Then
+        If publishSqlserverConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" & vbCrLf & Err.Description)
             Exit Sub
         End If
@@ -187,7 +192,7 @@ Partial Public Class MainForm
 
         TestDb.Label2.Text = "一千条数据需要10秒钟左右加载完毕！"
         ' SQL Server connections go in through testdbconn rather than testoleconn.
-        TestDb.testdbconn = sqlserverConn
+        TestDb.testdbconn = publishSqlserverConn
         TestDb.ShowDialog()
 
 
@@ -285,11 +290,13 @@ Partial Public Class MainForm
         Me.Button59.Enabled = False
         Application.DoEvents()
 
-        ' A port that isn't numeric makes CInt fail. The error is skipped, mysqlConn keeps its
-        ' previous value, and the Err.Description test below reports the failure.
-        mysqlConn = New MySQLConnection(New MySQLConnectionString(Me.TextBox45.Text.Trim(), Me.TextBox43.Text.Trim(), Me.TextBox46.Text.Trim(), Me.TextBox44.Text.Trim(), CInt(Me.TextBox47.Text.Trim())).AsString)
+        ' The connection held so far is closed first. A port that isn't numeric makes CInt fail.
+        ' The error is skipped, publishMysqlConn keeps its previous value (opened again below), and
+        ' the Err.Description test below reports the failure.
+        If Not publishMysqlConn Is Nothing Then publishMysqlConn.Close()
+        publishMysqlConn = New MySQLConnection(New MySQLConnectionString(Me.TextBox45.Text.Trim(), Me.TextBox43.Text.Trim(), Me.TextBox46.Text.Trim(), Me.TextBox44.Text.Trim(), CInt(Me.TextBox47.Text.Trim())).AsString)
 
-        mysqlConn.Open()
+        publishMysqlConn.Open()
 
 
         ' Under Resume Next, this non-empty description is the only sign that building or opening
@@ -312,7 +319,7 @@ Partial Public Class MainForm
         Dim cmd As MySQLCommand = New MySQLCommand
 
 
-        cmd.Connection = mysqlConn
+        cmd.Connection = publishMysqlConn
 
 
         ' SHOW TABLES returns one row per table with the name in column 0.
@@ -352,7 +359,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If mysqlConn Is Nothing Then
+        If publishMysqlConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -362,7 +369,7 @@ Partial Public Class MainForm
         Dim cmd As MySQLCommand = New MySQLCommand
 
 
-        cmd.Connection = mysqlConn
+        cmd.Connection = publishMysqlConn
 
 
         ' The name is wrapped in backticks, and any backtick inside it is doubled, so a name such
@@ -371,6 +378,10 @@ Partial Public Class MainForm
         cmd.CommandText = "DESCRIBE `" & Me.ComboBox36.Text.Trim().Replace("`", "``") & "`"
 
         Dim reader As MySQLDataReader = cmd.ExecuteReader()
+        If reader Is Nothing Then
+            MsgBox("获取字段失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
 
         Me.ComboBox35.Items.Clear()
         Me.ComboBox37.Items.Clear()
@@ -453,6 +464,7 @@ Partial Public Class MainForm
         ' Server=host;User ID=sa;Password=pw;Database=news.
         connectionString = "Server=" & Me.TextBox49.Text.Trim & ";User ID=" & Me.TextBox48.Text.Trim & ";Password=" & Me.TextBox50.Text.Trim & ";Database=" & Me.TextBox51.Text.Trim()
 
+        If Not sqlserverConn Is Nothing Then sqlserverConn.Close()
         sqlserverConn = New SqlConnection(connectionString)
         sqlserverConn.Open()
 
@@ -472,16 +484,16 @@ Partial Public Class MainForm
         Me.Button68.Text = " 打开数据库   获取数据表"
 
         ' The Tables schema collection holds one row per table or view, with TABLE_NAME in column
-        ' 2.
+        ' 2. Only the rows the filter keeps, the tables, are listed.
         dt = sqlserverConn.GetSchema("tables")
 
 
-        dt.DefaultView.RowFilter = "table_type='table'"
+        dt.DefaultView.RowFilter = "table_type='BASE TABLE'"
         Me.ComboBox47.Items.Clear()
 
         Dim dr As DataRow
 
-        For Each dr In dt.Rows
+        For Each dr In dt.DefaultView.ToTable().Rows
 
             Me.ComboBox47.Items.Add(dr(2).ToString())
 
@@ -545,6 +557,10 @@ Partial Public Class MainForm
         ' Columns are fetched for the table named in ComboBox47, and COLUMN_NAME from column 3
         ' fills all three mapping combos.
         dt = sqlserverConn.GetSchema("columns", New String() {Nothing, Nothing, Me.ComboBox47.Text})
+        If dt Is Nothing Then
+            MsgBox("获取字段失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
         Dim dr As DataRow
 
         Me.ComboBox46.Items.Clear()
@@ -571,8 +587,8 @@ Partial Public Class MainForm
     End Sub
     Private Sub Button73_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button73.Click
         On Error Resume Next
-        ' Second MySQL panel, with the same checks and connection as Button59. It writes to the
-        ' same mysqlConn field, so it replaces any connection opened from the first panel.
+        ' Second MySQL panel, with the same checks and connection as Button59. It writes to
+        ' mysqlConn, closing the connection held there first; Button59 keeps publishMysqlConn.
         If Me.TextBox55.Text = "" Then
             MsgBox("必须设置数据库服务器地址!", MsgBoxStyle.Information, "提示")
             Me.TextBox55.Focus()
@@ -609,6 +625,7 @@ Partial Public Class MainForm
 
         ' Arguments come in the same order as in Button59: server, database name, user name,
         ' TextBox53, and the port as an integer.
+        If Not mysqlConn Is Nothing Then mysqlConn.Close()
         mysqlConn = New MySQLConnection(New MySQLConnectionString(Me.TextBox55.Text.Trim(), Me.TextBox52.Text.Trim(), Me.TextBox54.Text.Trim(), Me.TextBox53.Text.Trim(), CInt(Me.TextBox56.Text.Trim())).AsString)
 
         mysqlConn.Open()
@@ -693,8 +710,7 @@ Partial Public Class MainForm
 
         End If
 
-        ' If the first panel was the last to open a database, mysqlConn points to that connection,
-        ' and DESCRIBE runs against its database.
+        ' mysqlConn is the connection Button73 opened; DESCRIBE runs against its database.
         If mysqlConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表！", MsgBoxStyle.Information, "提示")
             Exit Sub
@@ -712,6 +728,10 @@ Partial Public Class MainForm
         cmd.CommandText = "DESCRIBE `" & Me.ComboBox51.Text.Trim().Replace("`", "``") & "`"
 
         Dim reader As MySQLDataReader = cmd.ExecuteReader()
+        If reader Is Nothing Then
+            MsgBox("获取字段失败，原因：" & vbCrLf & Err.Description, MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
 
         Me.ComboBox50.Items.Clear()
         Me.ComboBox49.Items.Clear()

@@ -54,7 +54,7 @@ Partial Public Class MainForm
             If TextBox73.Text.Trim = "0" Then
                 sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p
             Else
-                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p & " limit " & TextBox73.Text.Trim
+                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p & " limit " & CLng(TextBox73.Text.Trim)
             End If
         Else
             sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p
@@ -86,7 +86,7 @@ Partial Public Class MainForm
         ' The list is cleared only after the connection and command are set up, so earlier results
         ' stay visible if validation fails.
         ListView11.Items.Clear()
-        Do While mydr.Read()
+        Do While mydr IsNot Nothing AndAlso mydr.Read()
             ' DBNull values become empty strings, so every row gets a title, an ID subitem and a
             ' Tag even when fields are missing.
             ListView11.Items.Add(IIf(IsDBNull(mydr.Item(ComboBox50.Text.Trim)), "", mydr.Item(ComboBox50.Text.Trim)))
@@ -118,7 +118,7 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         On Error Resume Next
-        If mysqlConn Is Nothing Then
+        If publishMysqlConn Is Nothing Then
             MsgBox("请先选择并打开数据库！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -141,12 +141,12 @@ Partial Public Class MainForm
             MsgBox("内容对应字段和标题对应字段不能相同！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        If mysqlConn Is Nothing Then
+        If publishMysqlConn Is Nothing Then
             MsgBox("请先打开数据库获取数据表!" & vbCrLf & Err.Description)
             Exit Sub
         End If
         TestDb.Label2.Text = "一千条数据需要10秒钟左右加载完毕！"
-        TestDb.testmyconn = mysqlConn
+        TestDb.testmyconn = publishMysqlConn
         TestDb.ShowDialog()
     End Sub
     ''' <summary>
@@ -204,7 +204,7 @@ Partial Public Class MainForm
             If TextBox69.Text.Trim = "0" Then
                 sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
             Else
-                sql0 = "select top " & TextBox69.Text.Trim & " * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
+                sql0 = "select top " & CLng(TextBox69.Text.Trim) & " * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
             End If
         Else
             sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
@@ -214,7 +214,7 @@ Partial Public Class MainForm
         Dim mydr As SqlDataReader = mycmd.ExecuteReader()
         Dim i0 As Integer
         ListView10.Items.Clear()
-        Do While mydr.Read()
+        Do While mydr IsNot Nothing AndAlso mydr.Read()
             ListView10.Items.Add(IIf(IsDBNull(mydr.Item(ComboBox46.Text.Trim)), "", mydr.Item(ComboBox46.Text.Trim)))
             ListView10.Items(ListView10.Items.Count - 1).SubItems.Add(IIf(IsDBNull(mydr.Item(ComboBox45.Text.Trim)), "", mydr.Item(ComboBox45.Text.Trim)))
             ListView10.Items(ListView10.Items.Count - 1).Tag = IIf(IsDBNull(mydr.Item(ComboBox52.Text.Trim)), "", mydr.Item(ComboBox52.Text.Trim))
@@ -335,7 +335,7 @@ Partial Public Class MainForm
                 Dim sql3 As String = "select id,title from wyc order by id desc"
                 Dim dr3 As OleDb.OleDbDataReader = db_record(sql3)
                 Me.ListView12.Items.Clear()
-                Do While dr3.Read()
+                Do While dr3 IsNot Nothing AndAlso dr3.Read()
                     Me.ListView12.Items.Add(dr3.Item("title"))
                     Me.ListView12.Items(Me.ListView12.Items.Count - 1).Tag = dr3.Item("id")
                     My.Application.DoEvents()
@@ -347,7 +347,7 @@ Partial Public Class MainForm
                 Dim sql1 As String = "select distinct class from mykws"
                 Dim dr1 As OleDb.OleDbDataReader = db_record(sql1)
                 ComboBox55.Items.Clear()
-                Do While dr1.Read()
+                Do While dr1 IsNot Nothing AndAlso dr1.Read()
                     ComboBox55.Items.Add(dr1.Item(0))
                     My.Application.DoEvents()
                 Loop
@@ -361,7 +361,7 @@ Partial Public Class MainForm
                 ' least one to select.
                 ComboBox59.Items.Clear()
                 ComboBox5.Items.Clear() : ComboBox6.Items.Clear() : ComboBox22.Items.Clear() : ComboBox44.Items.Clear() : ComboBox48.Items.Clear()
-                Do While dr2.Read()
+                Do While dr2 IsNot Nothing AndAlso dr2.Read()
                     ComboBox59.Items.Add(dr2.Item(1))
                     ComboBox5.Items.Add(dr2.Item(1))
                     ComboBox44.Items.Add(dr2.Item(1))
@@ -385,7 +385,7 @@ Partial Public Class MainForm
                 Dim sql4 As String = "select * from ctkws order by id desc"
                 Dim dr4 As OleDb.OleDbDataReader = db_record(sql4)
                 Me.ListView22.Items.Clear()
-                Do While dr4.Read()
+                Do While dr4 IsNot Nothing AndAlso dr4.Read()
                     Me.ListView22.Items.Add(dr4.Item("kw"))
                     Me.ListView22.Items(Me.ListView22.Items.Count - 1).SubItems.Add(dr4.Item("source"))
                     Me.ListView22.Items(Me.ListView22.Items.Count - 1).SubItems.Add(dr4.Item("maxnum"))
@@ -404,7 +404,7 @@ Partial Public Class MainForm
                 ' "所有分类" is added first, so index 0 always means every class and SelectedIndex = 0
                 ' below always succeeds. Null or empty cls values are shown as "默认分类".
                 ComboBox4.Items.Add("所有分类")
-                Do While dr1.Read()
+                Do While dr1 IsNot Nothing AndAlso dr1.Read()
                     If IsDBNull(dr1.Item(0)) Then
                         ComboBox4.Items.Add("默认分类")
                     Else
@@ -436,7 +436,7 @@ Partial Public Class MainForm
                 ComboBox24.Items.Add("所有分类")
                 ComboBox26.Items.Add("所有分类")
                 ComboBox43.Items.Add("所有分类")
-                Do While dr1.Read()
+                Do While dr1 IsNot Nothing AndAlso dr1.Read()
                     If IsDBNull(dr1.Item(0)) Then
                         ComboBox24.Items.Add("默认分类")
                         ComboBox26.Items.Add("默认分类")

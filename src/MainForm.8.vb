@@ -36,12 +36,12 @@ Partial Public Class MainForm
 
             Dim d3 As New System.IO.DirectoryInfo(strFilePath)
             Dim filepath As System.IO.FileInfo
-            ' Every file directly inside the folder is read, whatever its extension. Subfolders
-            ' are not visited.
-            For Each filepath In d3.GetFiles
+            ' Every .txt file directly inside the folder is read. Subfolders are not visited.
+            For Each filepath In d3.GetFiles("*.txt")
                 Dim filename As String = filepath.Name
-                ' Keeps only the text before the first dot, so rules.v2.txt gives the title rules.
-                filename = filename.Split(".")(0)
+                ' Keeps only the text before the first dot, trimmed, so rules.v2.txt gives the title
+                ' rules.
+                filename = filename.Split(".")(0).Trim
                 Dim filecontent As String = LoadFile(filepath.FullName)
                 ' The text is split on vbCrLf only. The first three lines hold fixed settings,
                 ' while the bracketed sections below are searched in the whole file text.
@@ -201,8 +201,10 @@ Partial Public Class MainForm
                     ' literals. The timespan and the time start value are written unquoted as
                     ' numbers produced by Val.
                     Dim sqlstr As String = "insert into spiderule (title,charset1,charset2,timespan,saveclass,urllist,cturlbeginhtm,cturlendhtm,ctbeginhtm,ctendhtm,titlebeginhtm,titleendhtm,titlemustin,titlenotin,contentbeginhtm,contentendhtm,contentmustin,contentnotin,timebeginhtm,timeendhtm,timemustin,frombeginhtm,fromendhtm,frommustin,fromnotin,authorbeginhtm,authorendhtm,authormustin,authornotin) values ('" & SqlText(filename) & "','" & SqlText(charset1) & "','" & SqlText(charset2) & "'," & Val(timespanvalue) & ",'" & SqlText(saveclass) & "','" & SqlText(urllist) & "','" & SqlText(cturlmustin) & "','" & SqlText(cturlnotin) & "','" & SqlText(cturlbeginhtm) & "','" & SqlText(cturlendhtm) & "','" & SqlText(titlename) & "','" & SqlText(namevalue) & "','" & SqlText(ctbeginhtm) & "','" & SqlText(ctendhtm) & "','" & SqlText(contentname) & "','" & SqlText(contentnamevalue) & "','" & SqlText(contentbeginhtm) & "','" & SqlText(contentendhtm) & "','" & SqlText(timename) & "','" & SqlText(timevalue) & "'," & Val(timebeginhtm) & ",'" & SqlText(fromname) & "','" & SqlText(fromvalue) & "','" & SqlText(frombeginhtm) & "','" & SqlText(fromendhtm) & "','" & SqlText(authorname) & "','" & SqlText(authorvalue) & "','" & SqlText(authorbeginhtm) & "','" & SqlText(authorendhtm) & "')"
+                    Err.Clear()
                     db_do(sqlstr)
-
+                    ' A failed insert stores nothing: the file gets no list row and is not counted.
+                    If Err.Number <> 0 Then Continue For
 
                     Dim listitem As New ListViewItem
                     listitem.Text = filename

@@ -205,7 +205,7 @@ Partial Public Class [MainForm]
                     vto = arr(1)
                     ' Single quotes are doubled so the values can sit inside the SQL string
                     ' literals.
-                    sSql = "select * from badkws where kws = '" & Replace(vfrom, "'", "''") & "' and rpkws = '" & Replace(vto, "'", "''") & "'"
+                    sSql = "select * from badkws where kws = '" & Replace(vfrom.Trim, "'", "''") & "' and rpkws = '" & Replace(vto.Trim, "'", "''") & "'"
                     ' A pair already stored is skipped, so importing the same file twice adds no
                     ' duplicate rows or list items.
                     isok = DbFun.db_check(sSql)

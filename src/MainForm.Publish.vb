@@ -9,7 +9,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
         If Not AccessMappingOk() Then Exit Sub
-        If BaseFun.accessConn Is Nothing OrElse BaseFun.accessConn.State <> ConnectionState.Open Then
+        If BaseFun.publishAccessConn Is Nothing OrElse BaseFun.publishAccessConn.State <> ConnectionState.Open Then
             MsgBox("请先打开数据库获取数据表!", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -22,7 +22,7 @@ Partial Public Class MainForm
                 marks &= ",?"
             End If
         Next
-        Dim cmd As New OleDbCommand("insert into [" & ComboBox11.Text.Trim.Replace("]", "]]") & "] (" & names.Substring(1) & ") values (" & marks.Substring(1) & ")", BaseFun.accessConn)
+        Dim cmd As New OleDbCommand("insert into [" & ComboBox11.Text.Trim.Replace("]", "]]") & "] (" & names.Substring(1) & ") values (" & marks.Substring(1) & ")", BaseFun.publishAccessConn)
         Dim src As New OleDbCommand("select * from content where id=?", myConn)
         If myConn.State = ConnectionState.Closed Then myConn.Open()
         For Each it As ListViewItem In ListView7.CheckedItems

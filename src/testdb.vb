@@ -9,8 +9,9 @@ Public Class TestDb
     Private isdo As Boolean
     Public Sub loaddb()
         ' Any failing statement is skipped and execution goes on with the next one. A bad table or
-        ' column name therefore leaves the list partly filled, yet the closing lines still run:
-        ' the finished label, the enabled exit button, isdo reset and the timer stopped.
+        ' column name therefore leaves the list partly filled, yet the closing lines still run: the
+        ' label (which then tells of the failure), the enabled exit button, isdo reset and the timer
+        ' stopped.
         On Error Resume Next
         Dim ewkc As Integer
         ' DoEvents inside the read loops lets Timer1 tick again while a load is running. isdo
@@ -35,13 +36,13 @@ Public Class TestDb
                 zxy = " asc"
             End If
             ' Only the exact text "0" or non-numeric text loads every row. Any other numeric text,
-            ' such as "00" or " 0", goes into TOP unchanged, because this comparison uses the
-            ' untrimmed text.
+            ' such as "00" or " 0", goes into TOP as a whole number, because this comparison uses
+            ' the untrimmed text.
             If IsNumeric(MainForm.TextBox74.Text) Then
                 If MainForm.TextBox74.Text = "0" Then
                     strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
                 Else
-                    strSelected = "select top " & MainForm.TextBox74.Text.Trim & " * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                    strSelected = "select top " & CLng(MainForm.TextBox74.Text.Trim) & " * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
                 End If
             Else
                 strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
@@ -113,7 +114,7 @@ Public Class TestDb
                 If MainForm.TextBox75.Text = "0" Then
                     str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
                 Else
-                    str2 = "select top " & MainForm.TextBox75.Text.Trim & " * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                    str2 = "select top " & CLng(MainForm.TextBox75.Text.Trim) & " * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
                 End If
             Else
                 str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
@@ -185,7 +186,7 @@ Public Class TestDb
                 If MainForm.TextBox76.Text = "0" Then
                     strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
                 Else
-                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy & " limit " & MainForm.TextBox76.Text.Trim
+                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy & " limit " & CLng(MainForm.TextBox76.Text.Trim)
                 End If
             Else
                 strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
@@ -232,7 +233,7 @@ Public Class TestDb
             ' the closing lines.
             testmyconn = Nothing
         End If
-        Me.Label2.Text = "数据加载完毕!"
+        Me.Label2.Text = If(Err.Number = 0, "数据加载完毕!", "数据加载失败：" & Err.Description)
         ' The exit button stays disabled until loading ends, so the form cannot be hidden in the
         ' middle of a load.
         Me.Button1.Enabled = True

@@ -31,28 +31,32 @@ Public Class AccessTests
     ' The messages btn gives with boxes set to good but, in turn: each box empty, the third box equal to
     ' the second, no open database.
     Private Shared Function Refusals(ByVal btn As Button, ByVal boxes As ComboBox(), ByVal good As String()) As String
-        Dim conn = Free.LinkBase.BaseFun.accessConn
+        Dim conn = Free.LinkBase.BaseFun.accessConn, target = Free.LinkBase.BaseFun.publishAccessConn
         H.Msgs.Clear()
         For i As Integer = 0 To boxes.Length + 1
             For j As Integer = 0 To boxes.Length - 1
                 boxes(j).Text = If(i = j, "", good(j))
             Next
             If i = boxes.Length Then boxes(2).Text = good(1)
-            If i > boxes.Length Then Free.LinkBase.BaseFun.accessConn = Nothing
+            If i > boxes.Length Then Free.LinkBase.BaseFun.accessConn = Nothing : Free.LinkBase.BaseFun.publishAccessConn = Nothing
             btn.PerformClick()
         Next
-        Free.LinkBase.BaseFun.accessConn = conn
+        Free.LinkBase.BaseFun.accessConn = conn : Free.LinkBase.BaseFun.publishAccessConn = target
         Return String.Join("|", H.Msgs.Select(Function(m) m.Trim()))
     End Function
 
-    ' TestDb's rows as Button46 shows them (ID, title, content, time, source, author), read once loaded.
+    Private Shared Loaded As String
+
+    ' TestDb's rows as Button46 shows them (ID, title, content, time, source, author), read once loaded;
+    ' its closing label goes to Loaded.
     Private Shared Function Preview() As String
         Dim rows As String = Nothing
         H.OnDialog(Sub(d)
                        Dim t As Free.TestDb = d, until As Date = Now.AddSeconds(20)
-                       Do Until t.Label2.Text = "数据加载完毕!" AndAlso t.Button1.Enabled OrElse Now > until
+                       Do Until t.Label2.Text.StartsWith("数据加载") AndAlso t.Button1.Enabled OrElse Now > until
                            Application.DoEvents() : Threading.Thread.Sleep(20)
                        Loop
+                       Loaded = t.Label2.Text
                        rows = String.Join("|", t.ListView7.Items.Cast(Of ListViewItem).Select(Function(x) String.Join(" ", x.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))))
                        If t.Button1.Enabled Then t.Button1.PerformClick() Else t.Close()
                        t.Tag = Nothing ' the same TestDb is shown again
@@ -89,6 +93,10 @@ Public Class AccessTests
         Next
         f.Button9.PerformClick()
         H.Check(f.ListView3.Items.Cast(Of ListViewItem).All(Function(x) x.Checked), "all checked")
+        f.ComboBox68.Text = "编号" ' a field the table lacks: the query fails
+        H.Within(20, Sub() f.Button39.PerformClick())
+        H.Said("共获取 0 条数据！")
+        H.Eq("就绪|True", f.status1.Text & "|" & f.Button39.Enabled, "fetch ended")
         H.Eq("请先选择数据表，然后再设置数据字段！|必须设置文章标题对应的字段！|必须设置文章内容对应的字段！|必须设置文章ID对应的字段！|内容对应字段、标题对应字段、文章ID字段不能又相同！|请先打开数据库获取数据表！",
              Refusals(f.Button39, {f.ComboBox7, f.ComboBox8, f.ComboBox9, f.ComboBox68}, {"news", "标题", "内容", "id"}), "Button39 checks")
     End Sub
@@ -107,6 +115,9 @@ Public Class AccessTests
         f.ComboBox14.Text = "标题" : f.ComboBox13.Text = "内容" : f.ComboBox12.Text = "来源" : f.ComboBox15.Text = "作者" : f.ComboBox33.Text = "id"
         f.TextBox74.Text = "2" : f.ComboBox72.SelectedIndex = 1
         H.Eq("1 新闻1 正文1  来源1 作者1|2 新闻2 正文2  来源2 作者2", Preview(), "preview, time unset")
+        H.Eq("数据加载完毕!", Loaded, "loaded")
+        f.ComboBox15.Text = "笔者" : Preview() : f.ComboBox15.Text = "作者"
+        H.Check(Loaded.StartsWith("数据加载失败："), "a field the table lacks is told: " & Loaded)
         ' Three local articles; the first and last listed are published, the time mapping left empty.
         Dim c As Object = Free.LinkBase.DbFun.NewConn()
         c.Open()
@@ -131,10 +142,15 @@ Public Class AccessTests
         H.Check(f.Enabled, "main window enabled after 退出")
         Dim refused As String = "请先选择数据表，然后再设置数据字段！|必须设置标题对应的字段！|必须选择内容对应的字段！|内容对应字段和标题对应字段不能相同！|请先打开数据库获取数据表!"
         H.Eq(refused, Refusals(f.Button50, {f.ComboBox11, f.ComboBox14, f.ComboBox13}, {"news", "标题", "内容"}), "Button50 checks, nothing published")
-        Free.LinkBase.BaseFun.accessConn.Close()
+        Free.LinkBase.BaseFun.publishAccessConn.Close()
         f.Button50.PerformClick()
         H.Said("请先打开数据库获取数据表!")
         H.Eq(refused, Refusals(f.Button46, {f.ComboBox11, f.ComboBox14, f.ComboBox13}, {"news", "标题", "内容"}), "Button46 checks")
+        ' 批量伪原创's source, opened before this target, is still the one its rows come from.
+        f.TabControl1.SelectedIndex = 3
+        H.NodeClick(f.TreeView3, 2)
+        H.Within(20, Sub() f.Button39.PerformClick())
+        H.Eq("新闻3 新闻2", String.Join(" ", f.ListView3.Items.Cast(Of ListViewItem).Select(Function(x) x.Text)), "source rows")
     End Sub
 
 End Class

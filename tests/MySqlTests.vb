@@ -34,6 +34,21 @@ Public Class MySqlTests
         H.Eq(Desc2, Rows(f.ListView11), "desc, limit 2")
         f.Button69.PerformClick()
         H.Eq(2, f.ListView11.CheckedItems.Count, "all checked")
+        f.ComboBox53.Text = "编号" ' a field the table lacks: the query fails
+        H.Within(20, Sub() f.Button71.PerformClick())
+        H.Said("共获取 0 条数据！")
+        H.Eq("就绪|True", f.status1.Text & "|" & f.Button71.Enabled, "fetch ended")
+        ReopenFails(f.Button73, f.TextBox53, f.Button72)
+    End Sub
+
+    ' Opening again with a wrong password fails; the column button then says why instead of hanging.
+    Private Shared Sub ReopenFails(ByVal open As Button, ByVal password As TextBox, ByVal columns As Button)
+        password.Text = "wrong"
+        open.PerformClick()
+        H.Said("打开数据库失败")
+        H.Within(20, Sub() columns.PerformClick())
+        H.Said("获取字段失败")
+        password.Text = "free123"
     End Sub
 
     Public Sub TestBatchWyc()
@@ -71,6 +86,7 @@ Public Class MySqlTests
         f.ComboBox41.Text = "title" : f.ComboBox40.Text = "body" : f.ComboBox39.Text = "dt" : f.ComboBox38.Text = "src" : f.ComboBox37.Text = "au"
         f.ComboBox35.Text = "id" : f.ComboBox74.SelectedIndex = 0 : f.TextBox76.Text = "2"
         H.Eq(Preview2, Preview(f.Button13), "preview desc, limit 2")
+        ReopenFails(f.Button59, f.TextBox44, f.Button58)
         DbFun.db_do("insert into content (title, cls, adddt) values ('旧文', '发布My', '2000-01-01 00:00:00'), ('新文', '发布My', '" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "')")
         f.TabControl1.SelectedIndex = 0 : f.TabControl1.SelectedIndex = 4
         f.ComboBox43.SelectedItem = "发布My" : f.ComboBox42.Text = "今天"

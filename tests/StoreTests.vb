@@ -39,15 +39,17 @@ Public Class StoreTests
         f.txtmaxnum.Text = "" : f.source2.Checked = True : Click(f.Button1, "添加成功")
         H.Eq("10", f.txtmaxnum.Text, "empty amount")
         Click(f.Button1, "已经存在")
+        f.source1.Checked = True : Click(f.Button1, "添加成功")
         f.txtruleid.Text = "r"
         H.DoubleClick(f.ListView22, Row(f.ListView22, "skw"))
         H.Eq("r|修改采集关键词", f.txtruleid.Text & "|" & f.GroupBox3.Text, "edit mode")
+        f.source1.Checked = True : Click(f.Button1, "已经存在") ' the 博客 row moved onto the 新闻 one
         f.txtkw.Text = "skw2" : f.txtmaxnum.Text = "5" : Click(f.Button1, "修改成功")
         H.Eq("5", f.ListView22.Items(Row(f.ListView22, "skw2")).SubItems(2).Text, "saved row")
         H.Raise(f.Label55, "OnClick", EventArgs.Empty)
         H.Eq("添加采集关键词|确定添加|", f.GroupBox3.Text & "|" & f.Button1.Text & "|" & f.txtkw.Text, "cancelled")
         SelAll(f.Button2, f.ListView22)
-        CheckOnly(f.ListView22, "skw2") : f.Button3.PerformClick()
+        CheckOnly(f.ListView22, "skw2", "skw") : f.Button3.PerformClick()
         H.Check(Row(f.ListView22, "skw2") < 0 And Q("select id from ctkws where kw='skw2'") = "", "deleted")
     End Sub
 
@@ -114,7 +116,10 @@ Public Class StoreTests
         H.Choose(f.FolderBrowserDialog1, dir) : Click(f.Button27, "成功导入1条数据")
         H.Eq(before.Replace(vbCrLf, ""), Q(all).Replace(vbCrLf, ""), "every field")
         H.Check(Row(f.ListView4, "规则文件") >= 0, "listed")
+        ' A rule file saved as UTF-16 reads as text with NULs, which the insert refuses: not counted or listed.
+        File.WriteAllText(Path.Combine(dir, "坏规则.txt"), File.ReadAllText(Path.Combine(dir, "规则文件.txt")), Text.Encoding.Unicode)
         H.Choose(f.FolderBrowserDialog1, dir) : Click(f.Button27, "成功导入0条数据")
+        H.Check(Row(f.ListView4, "坏规则") < 0, "not listed")
         Directory.Delete(dir, True)
     End Sub
 
@@ -168,5 +173,16 @@ Public Class StoreTests
         f.TabControl1.SelectedIndex = 2 : f.ListView22.Items.Clear() : H.NodeClick(f.TreeView1, 0)
         H.Check(f.txtclass.Items.Contains("载入类") And Row(f.ListView22, "tkw") >= 0, "keyword section")
         H.NodeClick(f.TreeView1, 1) : H.Check(Row(f.ListView4, "trule") >= 0, "rule section")
+        ' With the articles unreadable, the class lists stay empty instead of the window hanging.
+        DbFun.db_do("alter table content rename to content_off")
+        Try
+            H.Within(20, Sub()
+                             H.NodeClick(f.TreeView1, 0) : H.NodeClick(f.TreeView1, 2)
+                             f.TabControl1.SelectedIndex = 3 : H.NodeClick(f.TreeView3, 0)
+                         End Sub)
+            H.Eq("0|所有分类", f.txtclass.Items.Count & "|" & String.Join(",", f.ComboBox4.Items.Cast(Of Object)), "no classes")
+        Finally
+            DbFun.db_do("alter table content_off rename to content")
+        End Try
     End Sub
 End Class
