@@ -29,7 +29,7 @@ Partial Public Class MainForm
     ''' statement is skipped and execution goes on with the next line, so a failed query leaves the
     ''' lists partly filled instead of raising an error.
     ''' </summary>
-    Private Sub TreeView2_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
+    Private Sub TreeView1_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         On Error Resume Next
         ' Checked first, so an active keyword collection blocks the switch even if status1 shows
         ' no running work.

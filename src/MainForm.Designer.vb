@@ -264,7 +264,7 @@ Partial Class MainForm
     Friend WithEvents 关于软件 As ToolStripMenuItem
     Friend WithEvents 官方网站 As ToolStripMenuItem
     Friend WithEvents 帮助ToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents 系统基本设置ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 退出系统ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents 常规挖掘ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents 软件基本设置ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents 系统ToolStripMenuItem As ToolStripMenuItem
@@ -343,7 +343,7 @@ Partial Class MainForm
         Me.系统ToolStripMenuItem = New ToolStripMenuItem
         Me.软件基本设置ToolStripMenuItem = New ToolStripMenuItem
         Me.常规挖掘ToolStripMenuItem = New ToolStripMenuItem
-        Me.系统基本设置ToolStripMenuItem = New ToolStripMenuItem
+        Me.退出系统ToolStripMenuItem = New ToolStripMenuItem
         Me.帮助ToolStripMenuItem = New ToolStripMenuItem
         Me.官方网站 = New ToolStripMenuItem
         Me.在线升级 = New ToolStripMenuItem
@@ -924,11 +924,11 @@ Partial Class MainForm
         Me.MenuStrip1.Items.AddRange(New ToolStripItem() {Me.系统ToolStripMenuItem, Me.帮助ToolStripMenuItem})
         Me.MenuStrip1.Location = New Point(0, 0)
         Me.MenuStrip1.Size = New Size(1000, 24)
-        Me.系统ToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.软件基本设置ToolStripMenuItem, Me.常规挖掘ToolStripMenuItem, Me.系统基本设置ToolStripMenuItem})
+        Me.系统ToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.软件基本设置ToolStripMenuItem, Me.常规挖掘ToolStripMenuItem, Me.退出系统ToolStripMenuItem})
         Me.系统ToolStripMenuItem.Text = "系统"
         Me.软件基本设置ToolStripMenuItem.Text = "软件基本设置"
         Me.常规挖掘ToolStripMenuItem.Text = "常规挖掘"
-        Me.系统基本设置ToolStripMenuItem.Text = "退出系统"
+        Me.退出系统ToolStripMenuItem.Text = "退出系统"
         Me.帮助ToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.官方网站, Me.在线升级, Me.关于软件})
         Me.帮助ToolStripMenuItem.Text = "帮助"
         Me.官方网站.Text = "官方网站"

@@ -4,7 +4,7 @@ Imports System.Data.Odbc
 
 Imports MySQLDriverCS
 
-Partial Public Class [MainForm]
+Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents 在线升级 As System.Windows.Forms.ToolStripMenuItem
@@ -159,15 +159,15 @@ Partial Public Class [MainForm]
 
     End Sub
 
-    Private Sub 系统基本设置ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 系统基本设置ToolStripMenuItem.Click
+    Private Sub 退出系统ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 退出系统ToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub chkpr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         About.Show()
     End Sub
 
-    Private Sub chkalexa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
+    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Me.Close()
     End Sub
 
