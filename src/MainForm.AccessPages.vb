@@ -298,12 +298,12 @@ Partial Public Class MainForm
         Dim Cmd As New OleDbCommand
         Cmd.Connection = BaseFun.accessConn
 
-        Dim Abc As String
+        Dim sortOrder As String
         ' ComboBox71 index 0 sorts by the ID field descending. Any other index sorts ascending.
         If ComboBox71.SelectedIndex = 0 Then
-            Abc = " desc"
+            sortOrder = " desc"
         Else
-            Abc = " asc"
+            sortOrder = " asc"
         End If
         Dim rs As OleDbDataReader
         Dim i As Integer
@@ -315,12 +315,12 @@ Partial Public Class MainForm
             If TextBox72.Text = "0" Then
                 ' Names are bracketed with "]" doubled, so a name containing spaces or a closing
                 ' bracket still parses. For example, table a]b becomes [a]]b].
-                SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
+                SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & sortOrder
             Else
-                SQLstr = "select top " & CLng(TextBox72.Text.Trim) & " * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
+                SQLstr = "select top " & CLng(TextBox72.Text.Trim) & " * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & sortOrder
             End If
         Else
-            SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & Abc
+            SQLstr = "select * from [" & ComboBox7.Text.Trim.Replace("]", "]]") & "] order by [" & ComboBox68.Text.Trim.Replace("]", "]]") & "]" & sortOrder
         End If
         Cmd.CommandText = SQLstr
         rs = Cmd.ExecuteReader()

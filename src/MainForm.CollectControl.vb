@@ -22,9 +22,9 @@ Partial Public Class MainForm
 
         Dim mySelectQuery As String
         Dim dr As OleDb.OleDbDataReader
-        Dim myscom As New OleDb.OleDbCommand
+        Dim mycmd As New OleDb.OleDbCommand
 
-        myscom.Connection = myConn
+        mycmd.Connection = myConn
 
         Dim tmpid As Integer
 
@@ -34,8 +34,8 @@ Partial Public Class MainForm
         mySelectQuery = "select * from spiderule where id = " & tmpid
         Dim tmpcontent As String
 
-        myscom.CommandText = mySelectQuery
-        dr = myscom.ExecuteReader
+        mycmd.CommandText = mySelectQuery
+        dr = mycmd.ExecuteReader
 
         ' Read is called once, so only the first row returned for this id fills the form.
         dr.Read()
@@ -70,7 +70,7 @@ Partial Public Class MainForm
         Label53.Visible = True
         GroupBox13.Text = "修改采集规则：" & dr("title")
         dr.Close()
-        myscom.Dispose()
+        mycmd.Dispose()
 
     End Sub
 

@@ -297,9 +297,9 @@ Partial Public Class MainForm
     Private Function ListUrls(ByVal url As String, ByVal onepage As Boolean) As List(Of String)
         On Error Resume Next
         Dim arr, arr2
-        Dim Str, ChangeStrs, Memo As String
-        Dim Beg, Ends, d, f As Integer
-        Dim rs As Boolean
+        Dim template, ChangeStrs, Memo As String
+        Dim Beg, Ends, d, increment As Integer
+        Dim zeroPad As Boolean
         Dim addstr As String
         Dim p As Integer
 
@@ -309,7 +309,7 @@ Partial Public Class MainForm
         Else
 
             arr = Split(url, "(")
-            Str = arr(0)
+            template = arr(0)
             Memo = BaseFun.GetMemo(url, "(", ")")
 
             ' Fields of the range: type, start, end, then for the numeric type a step and a
@@ -323,16 +323,16 @@ Partial Public Class MainForm
             ' a character-code range.
             If CInt(arr2(0)) = 0 Then
 
-                f = arr2(3)
+                increment = arr2(3)
                 ' Only the exact lowercase text "false" turns padding off; any other value
                 ' turns it on.
                 If arr2(4) = "false" Then ''不补零
-                    rs = False
+                    zeroPad = False
                 Else
-                    rs = True
+                    zeroPad = True
                 End If
                 ' With start 2, end 10 and step 4, the values are 2, 6 and 10.
-                For d = Beg To Ends Step f
+                For d = Beg To Ends Step increment
                     addstr = ""
                     p = 0
                     ' Padding widens each number to the digit count of the end value. With end
@@ -341,12 +341,12 @@ Partial Public Class MainForm
                     If Len(CStr(d)) < Len(CStr(Ends)) Then
                         p = Len(CStr(Ends)) - Len(CStr(d))
                     End If
-                    If rs = True Then
+                    If zeroPad = True Then
                         For h As Integer = 1 To p
                             addstr = addstr & "0"
                         Next
                     End If
-                    ChangeStrs = Str.Replace("[#]", addstr & d)
+                    ChangeStrs = template.Replace("[#]", addstr & d)
                     ListUrls.Add(ChangeStrs)
                 Next
 
@@ -356,7 +356,7 @@ Partial Public Class MainForm
                 ' Start and end are character codes taken one by one, with no step or padding;
                 ' 65 to 67 gives the addresses with A, B and C in place of "[#]".
                 For d = Beg To Ends
-                    ChangeStrs = Str.Replace("[#]", Chr(d))
+                    ChangeStrs = template.Replace("[#]", Chr(d))
                     ListUrls.Add(ChangeStrs)
                 Next
 

@@ -38,13 +38,13 @@ Partial Public Class MainForm
             MsgBox("内容对应字段、标题对应字段、文章ID字段不能又相同！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        Dim p As String
+        Dim sortOrder As String
         ' Index 0 gives a descending sort. Any other index, including -1 when nothing is selected,
         ' gives ascending. The tab handler sets index 0 when the import tab is shown.
         If ComboBox20.SelectedIndex = 0 Then
-            p = " desc"
+            sortOrder = " desc"
         Else
-            p = " asc"
+            sortOrder = " asc"
         End If
         Dim sql0 As String
         ' The row count uses MySQL's trailing LIMIT clause. For example, table "art", sort field
@@ -52,12 +52,12 @@ Partial Public Class MainForm
         ' of "0" or non-numeric text gives the query with no limit.
         If IsNumeric(TextBox73.Text.Trim) Then
             If TextBox73.Text.Trim = "0" Then
-                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p
+                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sortOrder
             Else
-                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p & " limit " & CLng(TextBox73.Text.Trim)
+                sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sortOrder & " limit " & CLng(TextBox73.Text.Trim)
             End If
         Else
-            sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & p
+            sql0 = "select * from " & ComboBox51.Text.Trim & " order by " & ComboBox53.Text.Trim & sortOrder
         End If
 
         ' The query is fully built before the connection is checked, so an unopened database only
@@ -69,20 +69,20 @@ Partial Public Class MainForm
         status1.Text = "进行中..."
         Button71.Text = "正在获取中..."
         Button71.Enabled = False
-        Dim mycmd1 As New MySQLCommand()
-        mycmd1.Connection = mysqlConn
+        Dim setNamesCmd As New MySQLCommand()
+        setNamesCmd.Connection = mysqlConn
         ' Sets the session character set to gb2312 before the read, so the text columns that
         ' follow come back in that encoding. The command is disposed right after, and the reader
         ' gets a separate command.
-        mycmd1.CommandText = "Set Names 'gb2312'"
-        mycmd1.ExecuteNonQuery()
-        mycmd1.Dispose()
+        setNamesCmd.CommandText = "Set Names 'gb2312'"
+        setNamesCmd.ExecuteNonQuery()
+        setNamesCmd.Dispose()
 
         Dim mycmd As New MySQLCommand()
         mycmd.Connection = mysqlConn
         mycmd.CommandText = sql0
         Dim mydr As MySQLDataReader = mycmd.ExecuteReader()
-        Dim i0 As Integer
+        Dim rowCount As Integer
         ' The list is cleared only after the connection and command are set up, so earlier results
         ' stay visible if validation fails.
         ListView11.Items.Clear()
@@ -92,10 +92,10 @@ Partial Public Class MainForm
             ListView11.Items.Add(IIf(IsDBNull(mydr.Item(ComboBox50.Text.Trim)), "", mydr.Item(ComboBox50.Text.Trim)))
             ListView11.Items(ListView11.Items.Count - 1).SubItems.Add(IIf(IsDBNull(mydr.Item(ComboBox49.Text.Trim)), "", mydr.Item(ComboBox49.Text.Trim)))
             ListView11.Items(ListView11.Items.Count - 1).Tag = IIf(IsDBNull(mydr.Item(ComboBox53.Text.Trim)), "", mydr.Item(ComboBox53.Text.Trim))
-            i0 += 1
-            ' After the tenth row (i0 = 11 onward), the status count updates and DoEvents runs on
+            rowCount += 1
+            ' After the tenth row (rowCount = 11 onward), the status count updates and DoEvents runs on
             ' every row, so the window keeps repainting during long reads.
-            If i0 > 10 Then
+            If rowCount > 10 Then
                 status2.Text = "已获取 " & ListView11.Items.Count & " 条数据！"
                 My.Application.DoEvents()
             End If
@@ -104,7 +104,7 @@ Partial Public Class MainForm
         mycmd.Dispose()
         status2.Text = ""
         status1.Text = "就绪"
-        ' The final message reports the list's row count rather than i0, so it matches what the
+        ' The final message reports the list's row count rather than rowCount, so it matches what the
         ' user sees.
         MsgBox("共获取 " & ListView11.Items.Count & " 条数据！")
         Button71.Text = "获取数据库数据"
@@ -189,11 +189,11 @@ Partial Public Class MainForm
         Button66.Enabled = False
         Dim mycmd As New SqlCommand()
         mycmd.Connection = sqlserverConn
-        Dim p As String
+        Dim sortOrder As String
         If ComboBox3.SelectedIndex = 0 Then
-            p = " desc"
+            sortOrder = " desc"
         Else
-            p = " asc"
+            sortOrder = " asc"
         End If
 
         Dim sql0 As String
@@ -202,26 +202,26 @@ Partial Public Class MainForm
         ' asc". A value of "0" or non-numeric text selects every row.
         If IsNumeric(TextBox69.Text.Trim) Then
             If TextBox69.Text.Trim = "0" Then
-                sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
+                sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & sortOrder
             Else
-                sql0 = "select top " & CLng(TextBox69.Text.Trim) & " * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
+                sql0 = "select top " & CLng(TextBox69.Text.Trim) & " * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & sortOrder
             End If
         Else
-            sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & p
+            sql0 = "select * from " & ComboBox47.Text.Trim & " order by " & ComboBox52.Text.Trim & sortOrder
         End If
 
         mycmd.CommandText = sql0
         Dim mydr As SqlDataReader = mycmd.ExecuteReader()
-        Dim i0 As Integer
+        Dim rowCount As Integer
         ListView10.Items.Clear()
         Do While mydr IsNot Nothing AndAlso mydr.Read()
             ListView10.Items.Add(IIf(IsDBNull(mydr.Item(ComboBox46.Text.Trim)), "", mydr.Item(ComboBox46.Text.Trim)))
             ListView10.Items(ListView10.Items.Count - 1).SubItems.Add(IIf(IsDBNull(mydr.Item(ComboBox45.Text.Trim)), "", mydr.Item(ComboBox45.Text.Trim)))
             ListView10.Items(ListView10.Items.Count - 1).Tag = IIf(IsDBNull(mydr.Item(ComboBox52.Text.Trim)), "", mydr.Item(ComboBox52.Text.Trim))
-            i0 += 1
+            rowCount += 1
             ' The status refreshes and DoEvents runs only on every tenth row (10, 20, 30...),
             ' which keeps UI work small on large tables.
-            If i0 Mod 10 = 0 Then
+            If rowCount Mod 10 = 0 Then
                 status2.Text = "已获取 " & ListView10.Items.Count & " 条数据！"
                 My.Application.DoEvents()
             End If

@@ -35,18 +35,18 @@ Partial Public Class MainForm
         Dim sitecount, reccount As Integer
         Dim rs As OleDbDataReader
         Dim sSql As String
-        Dim allss As String
+        Dim ruleText As String
         Dim urllist As Object
-        Dim fff As String
+        Dim urllistText As String
 
         FolderBrowserDialog1.Description = "选择一个目标文件夹，每个规则导出一个文本文件,规则名为文件名，规则内容为文件内容。"
         FolderBrowserDialog1.SelectedPath = ""
         FolderBrowserDialog1.ShowDialog()
         FolderBrowserDialog1.ShowNewFolderButton = True
         ' An empty SelectedPath means no folder was chosen, and then nothing is exported.
-        Dim hh As String = FolderBrowserDialog1.SelectedPath
+        Dim folder As String = FolderBrowserDialog1.SelectedPath
 
-        If hh <> "" Then
+        If folder <> "" Then
 
             ' Rules are written only when BaseFun.CheckLvSel returns True; otherwise the user is
             ' asked to select at least one.
@@ -55,7 +55,7 @@ Partial Public Class MainForm
                 For sitecount = 0 To ListView4.Items.Count - 1
 
                     If ListView4.Items(sitecount).Checked = True Then
-                        allss = ""
+                        ruleText = ""
                         ' The Tag value is appended to the SQL unquoted, so the id is matched as a
                         ' number.
                         sSql = "select * from spiderule where id = " & ListView4.Items(sitecount).Tag
@@ -64,50 +64,50 @@ Partial Public Class MainForm
                         rs.Read()
                         ' The first line of the file holds both charsets joined by a comma, for
                         ' example "gb2312,utf-8".
-                        allss = allss & rs("charset1") & "," & rs("charset2") & vbCrLf
-                        allss = allss & rs("timespan") & vbCrLf
-                        allss = allss & rs("saveclass") & vbCrLf
+                        ruleText = ruleText & rs("charset1") & "," & rs("charset2") & vbCrLf
+                        ruleText = ruleText & rs("timespan") & vbCrLf
+                        ruleText = ruleText & rs("saveclass") & vbCrLf
                         '//////////////////////
-                        allss = allss & "[列表页]" & vbCrLf
+                        ruleText = ruleText & "[列表页]" & vbCrLf
                         ' A null urllist becomes an empty string, so Split yields one empty
                         ' element, which the check below skips.
-                        fff = IIf(IsDBNull(rs("urllist")), "", rs("urllist"))
+                        urllistText = IIf(IsDBNull(rs("urllist")), "", rs("urllist"))
 
 
                         ' List URLs are stored one per CRLF line; blank lines are dropped, so "a"
                         ' CRLF CRLF "b" exports as two lines, "a" and "b".
-                        urllist = Split(fff, vbCrLf)
+                        urllist = Split(urllistText, vbCrLf)
                         For reccount = 0 To UBound(urllist)
                             If urllist(reccount) <> "" Then
-                                allss = allss & urllist(reccount) & vbCrLf
+                                ruleText = ruleText & urllist(reccount) & vbCrLf
                             End If
                         Next reccount
-                        allss = allss & "[/列表页]" & vbCrLf
+                        ruleText = ruleText & "[/列表页]" & vbCrLf
                         '/////////////////////
-                        allss = allss & "[内容页网址规则-" & rs("ctbeginhtm") & "//*//]" & vbCrLf
-                        allss = allss & rs("cturlbeginhtm") & "//*//" & rs("cturlendhtm") & vbCrLf
-                        allss = allss & "[/内容页网址规则-" & rs("ctendhtm") & "//*//]" & vbCrLf
-                        allss = allss & "[文章标题-" & rs("titlemustin") & "//*//]" & vbCrLf
-                        allss = allss & rs("titlebeginhtm") & "//*//" & rs("titleendhtm") & vbCrLf
-                        allss = allss & "[/文章标题-" & rs("titlenotin") & "//*//]" & vbCrLf
-                        allss = allss & "[文章内容-" & rs("contentmustin") & "//*//]" & vbCrLf
-                        allss = allss & rs("contentbeginhtm") & "//*//" & rs("contentendhtm") & vbCrLf
-                        allss = allss & "[/文章内容-" & rs("contentnotin") & "//*//]" & vbCrLf
-                        allss = allss & "[文章时间-" & rs("timemustin") & "]" & vbCrLf
-                        allss = allss & rs("timebeginhtm") & "//*//" & rs("timeendhtm") & vbCrLf
-                        allss = allss & "[/文章时间]" & vbCrLf
-                        allss = allss & "[文章来源-" & rs("frommustin") & "//*//]" & vbCrLf
-                        allss = allss & rs("frombeginhtm") & "//*//" & rs("fromendhtm") & vbCrLf
-                        allss = allss & "[/文章来源-" & rs("fromnotin") & "//*//]" & vbCrLf
-                        allss = allss & "[文章作者-" & rs("authormustin") & "//*//]" & vbCrLf
-                        allss = allss & rs("authorbeginhtm") & "//*//" & rs("authorendhtm") & vbCrLf
-                        allss = allss & "[/文章作者-" & rs("authornotin") & "//*//]" & vbCrLf
-                        allss = allss & "[/列表页]" & vbCrLf
+                        ruleText = ruleText & "[内容页网址规则-" & rs("ctbeginhtm") & "//*//]" & vbCrLf
+                        ruleText = ruleText & rs("cturlbeginhtm") & "//*//" & rs("cturlendhtm") & vbCrLf
+                        ruleText = ruleText & "[/内容页网址规则-" & rs("ctendhtm") & "//*//]" & vbCrLf
+                        ruleText = ruleText & "[文章标题-" & rs("titlemustin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & rs("titlebeginhtm") & "//*//" & rs("titleendhtm") & vbCrLf
+                        ruleText = ruleText & "[/文章标题-" & rs("titlenotin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & "[文章内容-" & rs("contentmustin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & rs("contentbeginhtm") & "//*//" & rs("contentendhtm") & vbCrLf
+                        ruleText = ruleText & "[/文章内容-" & rs("contentnotin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & "[文章时间-" & rs("timemustin") & "]" & vbCrLf
+                        ruleText = ruleText & rs("timebeginhtm") & "//*//" & rs("timeendhtm") & vbCrLf
+                        ruleText = ruleText & "[/文章时间]" & vbCrLf
+                        ruleText = ruleText & "[文章来源-" & rs("frommustin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & rs("frombeginhtm") & "//*//" & rs("fromendhtm") & vbCrLf
+                        ruleText = ruleText & "[/文章来源-" & rs("fromnotin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & "[文章作者-" & rs("authormustin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & rs("authorbeginhtm") & "//*//" & rs("authorendhtm") & vbCrLf
+                        ruleText = ruleText & "[/文章作者-" & rs("authornotin") & "//*//]" & vbCrLf
+                        ruleText = ruleText & "[/列表页]" & vbCrLf
 
 
                         ' The file is named after the rule's title column, so writing to
-                        ' hh\title.txt overwrites an earlier export of a rule with the same title.
-                        BaseFun.SaveToFile(allss, hh & "\" & rs("title") & ".txt")
+                        ' folder\title.txt overwrites an earlier export of a rule with the same title.
+                        BaseFun.SaveToFile(ruleText, folder & "\" & rs("title") & ".txt")
                         rs.Close()
                         ' Lets the form repaint between rules while a long export runs.
                         My.Application.DoEvents()
@@ -233,7 +233,7 @@ Partial Public Class MainForm
     Private Sub Button93_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button93.Click
         On Error Resume Next
         Dim i As Integer
-        Dim hh, w As String
+        Dim fileName, exportText As String
 
         ' Nothing is exported unless BaseFun.CheckLvSel returns True for the list.
         If BaseFun.CheckLvSel(ListView15) = True Then
@@ -242,10 +242,10 @@ Partial Public Class MainForm
             SaveFileDialog1.Filter = "文本文档(*.txt)|*.txt"
 
             SaveFileDialog1.ShowDialog()
-            hh = SaveFileDialog1.FileName
+            fileName = SaveFileDialog1.FileName
 
             ' An empty FileName means the save dialog was cancelled.
-            If hh <> "" Then
+            If fileName <> "" Then
 
                 For i = 0 To ListView15.Items.Count - 1
 
@@ -254,15 +254,15 @@ Partial Public Class MainForm
                         ' lists pairs in reverse list order: checked items A→x then B→y give "B|y"
                         ' then "A|x". Each line uses the same "word|replacement" format that the
                         ' import reads.
-                        w = ListView15.Items(i).Text & "|" & ListView15.Items(i).SubItems(1).Text & vbCrLf & w
+                        exportText = ListView15.Items(i).Text & "|" & ListView15.Items(i).SubItems(1).Text & vbCrLf & exportText
                         My.Application.DoEvents()
                     End If
                 Next
-                BaseFun.SaveToFile(w, hh)
+                BaseFun.SaveToFile(exportText, fileName)
                 MsgBox("导出完成！", MsgBoxStyle.Information)
                 ' Opens the saved file with the program Windows associates with .txt files, so the
                 ' user can check the result.
-                ShellExecute(Me.Handle.ToInt32(), "Open", hh, "", "", 1)
+                ShellExecute(Me.Handle.ToInt32(), "Open", fileName, "", "", 1)
 
             End If
         Else
@@ -273,12 +273,12 @@ Partial Public Class MainForm
 
     Private Sub WebBrowser4_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
 
-        Dim e1 As HtmlElement = Nothing
-        Dim collection As HtmlDocument = WebBrowser4.Document
-        For i As Integer = 0 To collection.All.Count - 1
-            e1 = collection.All(i)
-            If e1.TagName = "DIV" Then
-                If Len(e1.InnerHtml) > 10000 Then
+        Dim element As HtmlElement = Nothing
+        Dim doc As HtmlDocument = WebBrowser4.Document
+        For i As Integer = 0 To doc.All.Count - 1
+            element = doc.All(i)
+            If element.TagName = "DIV" Then
+                If Len(element.InnerHtml) > 10000 Then
 
                 End If
             End If

@@ -257,14 +257,14 @@ Partial Public Class MainForm
         cmd.Connection = myConn
         Dim x, ruleid As Integer
         Dim rsse As OleDbDataReader
-        Dim litestr, rulestr As String
+        Dim sqlstr, rulestr As String
         ' The id comes from the item's Tag, which both branches of Button29_Click set to column 0
         ' of the row.
         ruleid = CType(Me.ListView4.SelectedItems(0).Tag, Integer)
 
         txtruleid.Text = ruleid
-        litestr = "select * from spiderule where id = " & ruleid
-        cmd.CommandText = litestr
+        sqlstr = "select * from spiderule where id = " & ruleid
+        cmd.CommandText = sqlstr
         rsse = cmd.ExecuteReader
         rsse.Read()
         rulestr = filterrule(rsse.Item("urllist"))

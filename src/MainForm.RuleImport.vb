@@ -34,10 +34,10 @@ Partial Public Class MainForm
         ' shown.
         If Not (strFilePath = "") Then
 
-            Dim d3 As New System.IO.DirectoryInfo(strFilePath)
+            Dim dir As New System.IO.DirectoryInfo(strFilePath)
             Dim filepath As System.IO.FileInfo
             ' Every .txt file directly inside the folder is read. Subfolders are not visited.
-            For Each filepath In d3.GetFiles("*.txt")
+            For Each filepath In dir.GetFiles("*.txt")
                 Dim filename As String = filepath.Name
                 ' Keeps only the text before the first dot, trimmed, so rules.v2.txt gives the title
                 ' rules.

@@ -13,7 +13,7 @@ Public Class TestDb
         ' label (which then tells of the failure), the enabled exit button, isdo reset and the timer
         ' stopped.
         On Error Resume Next
-        Dim ewkc As Integer
+        Dim rowCount As Integer
         ' DoEvents inside the read loops lets Timer1 tick again while a load is running. isdo
         ' stays True until the end, so Timer1_Tick does not start a second load on top of this
         ' one.
@@ -21,34 +21,34 @@ Public Class TestDb
         '从Access中载入数据
         If Not (testoleconn Is Nothing) Then
             Dim strSelected As String
-            Dim oleadocmd As New OleDbCommand
+            Dim olecmd As New OleDbCommand
             Dim oleReader As OleDbDataReader
             If testoleconn.State = ConnectionState.Closed Then
                 testoleconn.Open()
             End If
-            oleadocmd.Connection = testoleconn
-            Dim zxy As String
+            olecmd.Connection = testoleconn
+            Dim sortOrder As String
             ' SelectedIndex 0 sorts descending. Any other index, including -1 with nothing
             ' selected, sorts ascending.
             If MainForm.ComboBox72.SelectedIndex = 0 Then
-                zxy = " desc"
+                sortOrder = " desc"
             Else
-                zxy = " asc"
+                sortOrder = " asc"
             End If
             ' Only the exact text "0" or non-numeric text loads every row. Any other numeric text,
             ' such as "00" or " 0", goes into TOP as a whole number, because this comparison uses
             ' the untrimmed text.
             If IsNumeric(MainForm.TextBox74.Text) Then
                 If MainForm.TextBox74.Text = "0" Then
-                    strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                    strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & sortOrder
                 Else
-                    strSelected = "select top " & CLng(MainForm.TextBox74.Text.Trim) & " * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                    strSelected = "select top " & CLng(MainForm.TextBox74.Text.Trim) & " * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & sortOrder
                 End If
             Else
-                strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & zxy
+                strSelected = "select * from " & MainForm.ComboBox11.Text.Trim & " order by " & MainForm.ComboBox33.Text.Trim & sortOrder
             End If
-            oleadocmd.CommandText = strSelected
-            oleReader = oleadocmd.ExecuteReader()
+            olecmd.CommandText = strSelected
+            oleReader = olecmd.ExecuteReader()
             ListView7.Items.Clear()
             If Not (oleReader Is Nothing) Then
                 While oleReader.Read()
@@ -78,48 +78,48 @@ Public Class TestDb
                     Else
                         ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
                     End If
-                    ewkc += 1
+                    rowCount += 1
                     ' The label and message pump are refreshed once every 10 rows rather than on
                     ' every row. For example, 1000 rows give 100 refreshes.
-                    If ewkc Mod 10 = 0 Then
+                    If rowCount Mod 10 = 0 Then
                         Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
                 End While
                 oleReader.Close()
             End If
-            oleadocmd.Dispose()
-            oleadocmd = Nothing
+            olecmd.Dispose()
+            olecmd = Nothing
             ' The connection is dropped from this field but not closed here. A later loaddb call
             ' skips this source unless the caller assigns a connection again.
             testoleconn = Nothing
             '从Mssql中载入数据
         ElseIf Not (testdbconn Is Nothing) Then
-            Dim str2 As String
+            Dim strSelected As String
             Dim sqlcmd As New SqlCommand
             Dim sqlReader As SqlDataReader
             If testdbconn.State = ConnectionState.Closed Then
                 testdbconn.Open()
             End If
             sqlcmd.Connection = testdbconn
-            Dim zxy As String
+            Dim sortOrder As String
             If MainForm.ComboBox73.SelectedIndex = 0 Then
-                zxy = " desc"
+                sortOrder = " desc"
             Else
-                zxy = " asc"
+                sortOrder = " asc"
             End If
             If IsNumeric(MainForm.TextBox75.Text) Then
                 ' Same limit rule as the Access branch: only the exact text "0" or non-numeric
                 ' text means no TOP clause.
                 If MainForm.TextBox75.Text = "0" Then
-                    str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                    strSelected = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & sortOrder
                 Else
-                    str2 = "select top " & CLng(MainForm.TextBox75.Text.Trim) & " * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                    strSelected = "select top " & CLng(MainForm.TextBox75.Text.Trim) & " * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & sortOrder
                 End If
             Else
-                str2 = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & zxy
+                strSelected = "select * from " & MainForm.ComboBox27.Text.Trim & " order by " & MainForm.ComboBox34.Text.Trim & sortOrder
             End If
-            sqlcmd.CommandText = str2
+            sqlcmd.CommandText = strSelected
             sqlReader = sqlcmd.ExecuteReader()
             ListView7.Items.Clear()
             If Not (sqlReader Is Nothing) Then
@@ -146,8 +146,8 @@ Public Class TestDb
                     Else
                         ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
                     End If
-                    ewkc += 1
-                    If ewkc Mod 10 = 0 Then
+                    rowCount += 1
+                    If rowCount Mod 10 = 0 Then
                         Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
@@ -161,35 +161,35 @@ Public Class TestDb
             testdbconn = Nothing
             '从Mysql中载入数据
         ElseIf Not (testmyconn Is Nothing) Then
-            Dim myocmd As New MySQLDriverCS.MySQLCommand
+            Dim setNamesCmd As New MySQLDriverCS.MySQLCommand
             Dim mycmd As New MySQLDriverCS.MySQLCommand
             Dim strSelected As String
             Dim myReader As MySQLDriverCS.MySQLDataReader
             If testmyconn.State = ConnectionState.Closed Then
                 testmyconn.Open()
             End If
-            myocmd.Connection = testmyconn
+            setNamesCmd.Connection = testmyconn
             ' This runs on the same connection before the select, so the text columns read below
             ' come back in this character set.
-            myocmd.CommandText = "Set Names 'gb2312'"
-            myocmd.ExecuteNonQuery()
-            myocmd.Dispose()
-            Dim zxy As String
+            setNamesCmd.CommandText = "Set Names 'gb2312'"
+            setNamesCmd.ExecuteNonQuery()
+            setNamesCmd.Dispose()
+            Dim sortOrder As String
             If MainForm.ComboBox74.SelectedIndex = 0 Then
-                zxy = " desc"
+                sortOrder = " desc"
             Else
-                zxy = " asc"
+                sortOrder = " asc"
             End If
             If IsNumeric(MainForm.TextBox76.Text) Then
                 ' MySQL takes the row count as a trailing LIMIT clause instead of TOP. The "0" and
                 ' non-numeric cases still load all rows.
                 If MainForm.TextBox76.Text = "0" Then
-                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
+                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & sortOrder
                 Else
-                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy & " limit " & CLng(MainForm.TextBox76.Text.Trim)
+                    strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & sortOrder & " limit " & CLng(MainForm.TextBox76.Text.Trim)
                 End If
             Else
-                strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & zxy
+                strSelected = "select * from " & MainForm.ComboBox36.Text.Trim & " order by " & MainForm.ComboBox35.Text.Trim & sortOrder
             End If
             mycmd.Connection = testmyconn
             mycmd.CommandText = strSelected
@@ -219,8 +219,8 @@ Public Class TestDb
                     Else
                         ListView7.Items(ListView7.Items.Count - 1).SubItems.Add("")
                     End If
-                    ewkc += 1
-                    If ewkc Mod 10 = 0 Then
+                    rowCount += 1
+                    If rowCount Mod 10 = 0 Then
                         Me.Label1.Text = "已获取 " & ListView7.Items.Count & " 条数据！"
                         My.Application.DoEvents()
                     End If
