@@ -4,7 +4,6 @@ Imports System.Management '获取硬件序列号
 Imports System.Data.OleDb
 Imports System.Drawing.Imaging
 Imports System.Data.SqlClient
-Imports TheImage
 Imports MySQLDriverCS
 Imports Free.LinkBase
 
@@ -343,7 +342,7 @@ Partial Public Class MainForm
         status2.Text = ""
         ' Resetting the status to "就绪" re-enables tab switching in the tree handlers.
         status1.Text = "就绪"
-        MsgBox("共获取 " + CType(ListView3.Items.Count, String) + " 条数据！", 0)
+        MsgBox("共获取 " + CType(ListView3.Items.Count, String) + " 条数据！", MsgBoxStyle.OkOnly)
         Button39.Text = "获取数据库数据"
         Button39.Enabled = True
     End Sub

@@ -3,8 +3,6 @@ Imports System.Threading
 Imports System.Data.oledb
 Imports kwspider.kwspider
 Imports System.Runtime.Serialization.Formatters.Binary
-Imports LinkBase.BaseFun
-Imports LinkBase.DbFun
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
@@ -205,7 +203,7 @@ Partial Public Class MainForm
         Timer2.Enabled = False
         Button20.Enabled = False
 
-        MsgBox("采集完毕！", 64, "提示")
+        MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
 
     End Sub
 
@@ -220,7 +218,7 @@ Partial Public Class MainForm
         ' ListView22 in step with the table.
         On Error Resume Next
         If txtkw.Text = "" Then
-            MsgBox("必须输入关键词！", 64 + 0 + 0, "提示")
+            MsgBox("必须输入关键词！", MsgBoxStyle.Information, "提示")
             txtkw.Focus()
             Exit Sub
         End If
@@ -230,7 +228,7 @@ Partial Public Class MainForm
             txtmaxnum.Text = 10
         Else
             If Not IsNumeric(txtmaxnum.Text) Then
-                MsgBox("必须输入数字！", 64 + 0 + 0, "提示")
+                MsgBox("必须输入数字！", MsgBoxStyle.Information, "提示")
                 txtmaxnum.SelectionStart = 0
                 txtmaxnum.SelectionLength = Len(txtmaxnum.Text)
                 txtmaxnum.Focus()
@@ -278,9 +276,9 @@ Partial Public Class MainForm
                 ListView22.Items(ListView22.Items.Count - 1).SubItems.Add(txtclass.Text.Trim)
                 ' The Tag comes from db_maxid over ctkws.id, not from the insert statement itself.
                 ListView22.Items(ListView22.Items.Count - 1).Tag = db_maxid("ctkws", "id")
-                MsgBox("添加成功！", 64 + 0 + 0, "提示")
+                MsgBox("添加成功！", MsgBoxStyle.Information, "提示")
             Else
-                MsgBox("相同设置的关键词已经存在！", 64 + 0 + 0, "提示")
+                MsgBox("相同设置的关键词已经存在！", MsgBoxStyle.Information, "提示")
             End If
         Else
             Dim tmpsql As String
@@ -290,13 +288,13 @@ Partial Public Class MainForm
             tmpsql = "select id from ctkws where kw='" & Trim(txtkw.Text).Replace("'", "''") & "' and id <> " & CLng(txtkwsid.Text)
             tmpsql = tmpsql & " and source = '" & tmpsource & "'"
             If db_check(tmpsql) Then
-                MsgBox("相同设置的关键词已经存在！", 64 + 0 + 0, "提示")
+                MsgBox("相同设置的关键词已经存在！", MsgBoxStyle.Information, "提示")
             Else
                 tmpsql = "update ctkws set  kw = '" & Trim(txtkw.Text).Replace("'", "''") & "',maxnum = " & CLng(txtmaxnum.Text) & ",dts = '" & txtDate.Text.Replace("'", "''") & "',class = '" & IIf(txtclass.Text.Trim = "", "默认分类", txtclass.Text.Trim.Replace("'", "''")) & "',source = '"
                 ' The update targets the id in txtkwsid, and CLng converts it to a number.
                 tmpsql = tmpsql & tmpsource & "' where id = " & CLng(txtkwsid.Text)
                 db_do(tmpsql)
-                MsgBox("修改成功！", 64 + 0 + 0, "提示")
+                MsgBox("修改成功！", MsgBoxStyle.Information, "提示")
 
                 '改变分类列表
                 ListView22.Items.Clear()
@@ -635,7 +633,7 @@ Partial Public Class MainForm
 
     Private Sub Button18_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button18.Click
         ' Articles are deleted only when the answer is Yes.
-        If MsgBox("是否真的要删除？", 4) = vbYes Then
+        If MsgBox("是否真的要删除？", MsgBoxStyle.YesNo) = vbYes Then
             DelListDb(ListView1, "delete * from content where id =")
         End If
 
@@ -647,7 +645,7 @@ Partial Public Class MainForm
 
     Private Sub Button23_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button23.Click
         ' Rules are deleted the same way, using the id in each ListView4 row's Tag.
-        If MsgBox("是否真的要删除？", 4) = vbYes Then
+        If MsgBox("是否真的要删除？", MsgBoxStyle.YesNo) = vbYes Then
             DelListDb(ListView4, "delete * from spiderule where id =")
         End If
     End Sub

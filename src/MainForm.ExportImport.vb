@@ -24,8 +24,6 @@ Partial Public Class MainForm
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents WebBrowser4 As System.Windows.Forms.WebBrowser
 
-    Private Delegate Sub SetTextDelegate(ByVal v0 As String, ByVal v1 As String)
-    Private Delegate Sub SetTextDelegate1(ByVal v0 As String, ByVal v1 As String, ByVal v2 As String)
 
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
@@ -149,9 +147,9 @@ Partial Public Class MainForm
         If MsgBox("在线更新前，将会先关闭本软件，确实要更新吗？", MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
             Dim path As String
             path = Application.StartupPath & "/在线升级.exe"
-            ' Starts the updater from the application folder, with window style 1 (normal window
-            ' with focus), before this form is disposed.
-            Shell(path, 1)
+            ' Starts the updater from the application folder, in a normal window with focus, before
+            ' this form is disposed.
+            Shell(path, AppWinStyle.NormalFocus)
             ' Disposing the form after the launch lets the updater run while this window is torn
             ' down.
             Me.Dispose()

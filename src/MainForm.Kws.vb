@@ -105,7 +105,7 @@ Partial Public Class MainForm
         status1.Text = "已完成"
         Timer1.Enabled = False
         Button99.Enabled = False
-        MsgBox("采集完毕！", 64, "提示")
+        MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
     End Sub
 
 End Class

@@ -75,7 +75,7 @@ Partial Public Class MainForm
         status1.Text = "已完成"
         Button100.Text = "开始采集"
         Button20.Enabled = False
-        MsgBox("采集完毕！", 64, "提示")
+        MsgBox("采集完毕！", MsgBoxStyle.Information, "提示")
     End Sub
 
     ' A rule thread: takes the queued rules one at a time until none is left.

@@ -3,7 +3,6 @@ Imports System.Data.SqlClient
 Imports MySQLDriverCS
 Imports System.ComponentModel
 Imports System.Security.Cryptography
-Imports LinkBase
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 

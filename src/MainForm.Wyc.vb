@@ -118,7 +118,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub Button77_Click(sender As Object, e As EventArgs) Handles Button77.Click, Button83.Click, Button96.Click
-        If MsgBox("是否真的要删除？", 4) <> vbYes Then Exit Sub
+        If MsgBox("是否真的要删除？", MsgBoxStyle.YesNo) <> vbYes Then Exit Sub
         If sender Is Button83 Then DelListDb(ListView14, "delete * from mykws where id =")
         If sender Is Button96 Then DelListDb(ListView15, "delete * from badkws where id =")
         If sender Is Button77 Then DelListDb(ListView12, "delete * from wyc where id =") : LoadWyc()
